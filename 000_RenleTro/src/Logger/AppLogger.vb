@@ -94,7 +94,7 @@ Namespace Logger
 
         Private Shared Sub Write(ByVal Level As LogLevel, ByVal Unconditional As Boolean, ByVal Format As String, ByVal Args() As Object)
             Dim Text As String = If(Args Is Nothing OrElse Args.Length = 0, Format, String.Format(Format, Args))
-            Dim Line As String = String.Format("{0:yyyy-MM-dd HH:mm:ss.fff} [{1}] {2}: {3}", Date.Now, Threading.Thread.CurrentThread.ManagedThreadId, Level, Text)
+            Dim Line As String = String.Format("{0:yyyy-MM-dd HH:mm:ss.fff} [{1}] {2}: {3}", Date.Now, System.Threading.Thread.CurrentThread.ManagedThreadId, Level, Text)
             Diagnostics.Trace.WriteLine(Line)
             SyncLock mWriters
                 For Each Writer In mWriters
