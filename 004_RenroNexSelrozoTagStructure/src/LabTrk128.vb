@@ -45,13 +45,13 @@ Partial Public Class LabTrk128
                                                   & "\." & Segment_Identifier _
                                                   & "\." & Facility_ID_Identifier _
                                                   & "\." & Chem_Area_Identifier _
-                                                  & "\." & Sphera_ID_Identifier _
                                                   & "\." & Station_Identifier _
                                                   & "\." & Year_Identifier _
                                                   & "\." & DOY_Identifier _
                                                   & "\." & Hour_Identifier _
                                                   & "\." & Minute_Identifier _
-                                                  & "\." & Tnth_Min_Identifier
+                                                  & "\." & Tnth_Min_Identifier _
+                                                  & "\." & Sphera_ID_Identifier
 
     ''' <summary>
     ''' The prefix is matched without regard to case and the body with case. Both patterns are
@@ -135,6 +135,10 @@ Partial Public Class LabTrk128
         Employee = &H2
         Location = &H3
         Unknown = &H7F
+        Item = Asset
+        Chem_Sub = Asset
+        Chemical = Asset
+        User = Employee
     End Enum
     Public Property TagType As Tag_Type
         Get
@@ -258,14 +262,14 @@ Partial Public Class LabTrk128
     ' ------------------
     Public ReadOnly Property UniqueData As String
         Get
-            Return $"{TagType.ToString}.{FacilityID.ToString}.{ChemicalArea.ToString}.{Station.ToString}.{TagYear.ToString}.{TagDOY.ToString}.{TagHour.ToString}.{TagMinute.ToString}.{TagTenthMin.ToString}.{SpheraID.ToString}"
+            Return $"{TagType.ToString("D")}.{FacilityID.ToString}.{ChemicalArea.ToString}.{Station.ToString}.{TagYear.ToString}.{TagDOY.ToString}.{TagHour.ToString}.{TagMinute.ToString}.{TagTenthMin.ToString}.{SpheraID.ToString}"
         End Get
     End Property
 
     ' Encoding Strings
     ' ----------------
     Public Overrides Function GetEncodingString() As String
-        Return String.Format("urn:napex:tag:" & EncodingScheme & ":{0}.{1}", FilterValue, UniqueData)
+        Return String.Format("urn:napex:tag:" & EncodingScheme & ":{0:D}.{1}", FilterValue, UniqueData)
     End Function
     Public Function GetDisplayString() As String
         Return String.Format("LabTrk:{0}", UniqueData)
@@ -363,7 +367,7 @@ Partial Public Class LabTrk128
         Try
             ' Produces four hex digits for the PC, a hyphen, and then 32 hex digits, four for each
             ' of the eight EPC words.
-            Dim TagHex As String = Gen2PC.ToString("X4") & "-" & EPCData.AsString("X4", "")
+            Dim TagHex As String = Gen2PC.ToString("X4") & "-" & EPCData.AsString("", "X4")
             Dim Tag As EPCEncoding = Nothing
             EPCEncodingFactory.TryParseHex(TagHex, Tag)
             Return Tag
@@ -393,12 +397,12 @@ Partial Public Class LabTrk128
         If Regex.Match(Uri, UriRegexPatternTag).Success = True Then
 
             ' Parse the URI
-            Dim Values() As String = Uri.Split(New Char() {":"c})(5).Split(New Char() {"."c})
+            Dim Values() As String = Uri.Split(New Char() {":"c})(4).Split(New Char() {"."c})
 
             Dim FilterValue As FilterValues = CType(Values(0), Byte)
             Dim TagType As UInt16 = CUInt(Values(1))
             Dim FacilityID As Int32 = CType(Values(2), Int32)
-            Dim ChemArea As UInt16 = CUInt(Values(3))
+            Dim ChemArea As UInt32 = CUInt(Values(3))
             Dim Station As UInt16 = CUInt(Values(4))
             Dim TagYear As UInt16 = CUInt(Values(5))
             Dim TagDoy As UInt16 = CUInt(Values(6))
@@ -509,6 +513,26 @@ Partial Public Class LabTrk128
         End If
 
         InitNApexTag(NumBits, Gen2PC, EPCData)
+    End Sub
+
+    ''' <summary>
+    ''' Builds a tag from its fields, in the order of the tag URI. A filter value outside 0 to 7 or
+    ''' a field outside its range throws EPCFieldOutOfRangeException.
+    ''' </summary>
+    Public Sub New(ByVal FilterValue As FilterValues, ByVal TagType As Tag_Type, ByVal FacilityID As Int32, ByVal ChemicalArea As UInt32, ByVal Station As UInt16, ByVal TagYear As UInt16, ByVal TagDOY As UInt16, ByVal TagHour As UInt16, ByVal TagMinute As UInt16, ByVal TagTenthMin As UInt16, ByVal SpheraID As UInt32)
+        MyBase.New()
+        InitNApexTag(NumBits, 0, New UInt16(WordsForNumBits(NumBits) - 1) {})
+        Me.FilterValue = FilterValue
+        Me.TagType = TagType
+        Me.FacilityID = FacilityID
+        Me.ChemicalArea = ChemicalArea
+        Me.Station = Station
+        Me.TagYear = TagYear
+        Me.TagDOY = TagDOY
+        Me.TagHour = TagHour
+        Me.TagMinute = TagMinute
+        Me.TagTenthMin = TagTenthMin
+        Me.SpheraID = SpheraID
     End Sub
 
 #End Region
