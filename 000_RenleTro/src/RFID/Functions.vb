@@ -10,11 +10,11 @@ Namespace RFID.EPCglobal.TDS
 
 #Region "Constants"
 
-        Public Const PCLengthShift As Integer = 11
-        Public Const PCLengthMask As UInt16 = &HF800US
-        Public Const PCToggleMask As UInt16 = &H100US
-        Public Const PCAFIMask As UInt16 = &HFFUS
-        Public Const MaxEPCWords As Integer = 31
+        Friend Const PCLengthShift As Integer = 11
+        Friend Const PCLengthMask As UInt16 = &HF800US
+        Friend Const PCToggleMask As UInt16 = &H100US
+        Friend Const PCAFIMask As UInt16 = &HFFUS
+        Friend Const MaxEPCWords As Integer = 31
 
 #End Region
 
