@@ -28,6 +28,7 @@ Namespace DevExpress.XtraGrid
         Private mMainView As GridView
         Private mInitializing As Boolean
         Private mList As Object
+        Private mFooterPending As Boolean
 
 #End Region
 
@@ -127,8 +128,19 @@ Namespace DevExpress.XtraGrid
             UpdateFooter()
         End Sub
 
+        ''' <summary>
+        ''' Row changes update the footer once per burst, on the control's thread.
+        ''' </summary>
         Private Sub OnListChanged(ByVal sender As Object, ByVal e As ListChangedEventArgs)
-            UpdateFooter()
+            If Not IsHandleCreated Then
+                UpdateFooter()
+            ElseIf Not mFooterPending Then
+                mFooterPending = True
+                BeginInvoke(New MethodInvoker(Sub()
+                                                  mFooterPending = False
+                                                  UpdateFooter()
+                                              End Sub))
+            End If
         End Sub
 
         ''' <summary>
@@ -165,7 +177,7 @@ Namespace DevExpress.XtraGrid
             If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
             Dim col As GridColumn = TryCast(Grid.Columns(e.ColumnIndex).Tag, GridColumn)
             Dim edit As RepositoryItemButtonEdit = If(col Is Nothing, Nothing, TryCast(col.ColumnEdit, RepositoryItemButtonEdit))
-            If edit Is Nothing Then Exit Sub
+            If edit Is Nothing OrElse Not col.OptionsColumn.AllowEdit OrElse Not mMainView.OptionsBehavior.Editable Then Exit Sub
             Grid.CurrentCell = Grid.Rows(e.RowIndex).Cells(e.ColumnIndex)
             edit.RaiseButtonClick(Me, edit.Buttons.FirstOrDefault())
         End Sub
@@ -282,7 +294,7 @@ Namespace DevExpress.XtraGrid.Views.Grid
             End Get
             Set(ByVal value As Integer)
                 If Grid Is Nothing OrElse value < 0 OrElse value >= Grid.Rows.Count OrElse Grid.Columns.Count = 0 Then Exit Property
-                Dim firstCol As DataGridViewColumn = Grid.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
+                Dim firstCol As DataGridViewColumn = Grid.Columns.Cast(Of DataGridViewColumn)().FirstOrDefault(Function(c) c.Visible)
                 If firstCol IsNot Nothing Then Grid.CurrentCell = Grid.Rows(value).Cells(firstCol.Index)
             End Set
         End Property
@@ -389,6 +401,11 @@ Namespace DevExpress.XtraGrid.Columns
         Public ReadOnly Property AppearanceCell As New AppearanceObject
         Public ReadOnly Property Summary As New List(Of GridSummaryItem)
 
+        ''' <summary>
+        ''' AllowEdit False keeps the column's editor (and its button) from being used.
+        ''' </summary>
+        Public ReadOnly Property OptionsColumn As New OptionsColumn
+
         Public Property SortOrder As ColumnSortOrder
             Get
                 Return mSortOrder
@@ -398,6 +415,10 @@ Namespace DevExpress.XtraGrid.Columns
                 If View IsNot Nothing Then View.ApplySort()
             End Set
         End Property
+    End Class
+
+    Public Class OptionsColumn
+        Public Property AllowEdit As Boolean = True
     End Class
 
     ''' <summary>

@@ -6,6 +6,7 @@ Imports DevExpress.Drawing
 Imports DevExpress.Utils
 Imports DevExpress.XtraPrinting
 Imports DevExpress.XtraPrinting.Drawing
+Imports DevExpress.XtraPrinting.Preview
 
 Namespace DevExpress.XtraPrinting
 
@@ -48,6 +49,31 @@ Namespace DevExpress.XtraPrinting.Drawing
 
     Public Class Watermark
         Public Property Id As String = String.Empty
+    End Class
+
+End Namespace
+
+Namespace DevExpress.XtraPrinting.Preview
+
+    ''' <summary>
+    ''' The preview window: the report's pages one below the other.
+    ''' </summary>
+    Public Class PrintPreviewFormEx
+        Inherits Form
+
+        Public ReadOnly Property Report As DevExpress.XtraReports.UI.XtraReport
+
+        Public Sub New(ByVal report As DevExpress.XtraReports.UI.XtraReport)
+            Me.Report = report
+            Text = "Print Preview"
+            Size = New Size(1000, 800)
+            StartPosition = FormStartPosition.CenterScreen
+            Dim pnl As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True, .FlowDirection = FlowDirection.TopDown, .WrapContents = False, .BackColor = Color.Gray}
+            For Each p In report.Pages
+                pnl.Controls.Add(New PictureBox With {.Image = p.Image, .SizeMode = PictureBoxSizeMode.AutoSize, .Margin = New Padding(10)})
+            Next
+            Controls.Add(pnl)
+        End Sub
     End Class
 
 End Namespace
@@ -410,10 +436,10 @@ Namespace DevExpress.XtraReports.UI
             Using f As Font = If(c.Font, Font).ToFont(), sf As New StringFormat
                 sf.Alignment = CType(align Mod 3, StringAlignment)
                 sf.LineAlignment = CType(align \ 3, StringAlignment)
-                If Not c.Multiline Then sf.FormatFlags = StringFormatFlags.NoWrap
-                sf.Trimming = StringTrimming.EllipsisCharacter
                 ' Report units are hundredths of an inch and a page pixel is one unit: points scale by 100/72.
                 Using scaled As New Font(f.FontFamily, f.SizeInPoints * 100.0! / 72.0!, f.Style, GraphicsUnit.Pixel)
+                    ' Words wrap and the label grows downwards to show its whole text.
+                    r.Height = Math.Max(r.Height, g.MeasureString(text, scaled, CInt(r.Width), sf).Height)
                     g.DrawString(text, scaled, Brushes.Black, r, sf)
                 End Using
             End Using
@@ -430,7 +456,7 @@ Namespace DevExpress.XtraReports.UI
         Implements IDisposable
 
         Public ReadOnly Property Report As XtraReport
-        Public ReadOnly Property PreviewForm As Form
+        Public ReadOnly Property PreviewForm As PrintPreviewFormEx
 
         Public Sub New(ByVal report As XtraReport, ByVal createDocument As Boolean)
             Me.Report = report
@@ -442,12 +468,7 @@ Namespace DevExpress.XtraReports.UI
         ''' </summary>
         Public Sub ShowPreviewDialog()
             If Report.Pages.Count = 0 Then Report.CreateDocument()
-            _PreviewForm = New Form With {.Text = "Print Preview", .Size = New Size(1000, 800), .StartPosition = FormStartPosition.CenterScreen}
-            Dim pnl As New FlowLayoutPanel With {.Dock = DockStyle.Fill, .AutoScroll = True, .FlowDirection = FlowDirection.TopDown, .WrapContents = False, .BackColor = Color.Gray}
-            For Each p In Report.Pages
-                pnl.Controls.Add(New PictureBox With {.Image = p.Image, .SizeMode = PictureBoxSizeMode.AutoSize, .Margin = New Padding(10)})
-            Next
-            _PreviewForm.Controls.Add(pnl)
+            _PreviewForm = New PrintPreviewFormEx(Report)
             _PreviewForm.ShowDialog()
         End Sub
 
