@@ -295,7 +295,7 @@ Namespace DevExpress.XtraReports.UI
             mLayout = New List(Of List(Of DrawItem))
             Dim openRow As Object = Nothing
             Dim keys As String() = Nothing
-            NewPage(Nothing, groups, 0)
+            NewPage(rows.FirstOrDefault(), groups, 0)
             For Each row In rows
                 Dim level As Integer = 0
                 If keys IsNot Nothing Then
