@@ -11,6 +11,7 @@ Public Enum AntennaSelection As UShort
     ANTENNA_2_THEN_1 = 2
     CONFIGURED_LIST = 3
     READ_MULTIPLE_SEARCH_FLAGS_EMBEDDED_OP = 4
+    OptionalTagData = READ_MULTIPLE_SEARCH_FLAGS_EMBEDDED_OP
     READ_MULTIPLE_SEARCH_FLAGS_TAG_STREAMING = 8
     LARGE_TAG_POPULATION_SUPPORT = 16
     READ_MULTIPLE_SEARCH_FLAGS_STATUS_REPORT_STREAMING = 32
@@ -301,6 +302,7 @@ End Enum
 ''' </summary>
 Public Enum StatusCode As UShort
     Successful = 0
+    Success = Successful
     UnknownError = 65535
     FAULT_MSG_WRONG_NUMBER_OF_DATA = 256
     FAULT_INVALID_OPCODE = 257
@@ -322,6 +324,7 @@ Public Enum StatusCode As UShort
     FAULT_FLASH_WRITE_TO_ILLEGAL_SECTOR = 773
     FAULT_FLASH_VERIFY_FAILED = 774
     FAULT_NO_TAGS_FOUND = 1024
+    NoTagToRead = FAULT_NO_TAGS_FOUND
     FAULT_NO_PROTOCOL_DEFINED = 1025
     FAULT_INVALID_PROTOCOL_SPECIFIED = 1026
     FAULT_WRITE_PASSED_LOCK_FAILED = 1027
@@ -358,6 +361,7 @@ Public Enum StatusCode As UShort
     FAULT_AHAL_INVALID_ANTENA_CONFIG = 1287
     FAULT_TAG_ID_BUFFER_NOT_ENOUGH_TAGS_AVAILABLE = 1536
     FAULT_TAG_ID_BUFFER_FULL = 1537
+    TagIdBufferFull = FAULT_TAG_ID_BUFFER_FULL
     FAULT_TAG_ID_BUFFER_REPEATED_TAG_ID = 1538
     FAULT_TAG_ID_BUFFER_NUM_TAG_TOO_LARGE = 1539
 End Enum
@@ -374,6 +378,63 @@ Public Enum UserMode As Byte
     PORTAL = 3
     MEDICAL_CABINET = 4
     OPEN = 255
+End Enum
+
+''' <summary>
+''' The opcodes under the names MercuryComm sends them by; each is the member of the
+''' cmdBootLoader, cmdApplicationTag, cmdGetApplication or cmdSetApplication group below.
+''' Get_Number_Tags_In_Buffer is the tag buffer opcode sent without data, which answers the
+''' buffer's read and write indexes.
+''' </summary>
+Public Enum CmdCodes As Byte
+    MFGBL_cmd_read_flash_block = cmdBootLoader.ReadFlash
+    MFGBL_cmd_fw_version = cmdBootLoader.GetBootLoaderVersion
+    MFGBL_cmd_boot_firmware = cmdBootLoader.BootFirmware
+    MFGBL_cmd_set_uart_baudrate = cmdBootLoader.SetBaudRate
+    MFGBL_cmd_erase_flash_sector = cmdBootLoader.EraseFlashSector
+    MFGBL_cmd_verify_image_crc = cmdBootLoader.VerifyImageCRC
+    MFGBL_cmd_start_bootloader = cmdBootLoader.StartBootLoader
+    MFGBL_cmd_get_current_program = cmdBootLoader.GetCurrentProgram
+    MFGBL_cmd_write_flash_sector = cmdBootLoader.WriteFlashSector
+    MFGBL_cmd_get_sector_size = cmdBootLoader.GetSectorSize
+    Write_Flash_Sector = cmdBootLoader.ModifyFlashSector
+    Get_HW_Version = cmdGetApplication.GetHardwareVersion
+    Single_Read_Tag_Id = cmdApplicationTag.ReadTagSingle
+    Multi_Read_Tag_Id = cmdApplicationTag.ReadTagMultiple
+    Gen2_Write_Tag = cmdApplicationTag.WriteTagEPC
+    Gen2_Write_Tag_Data = cmdApplicationTag.WriteTagData
+    Gen2_Lock_Tag = cmdApplicationTag.LockTag
+    Gen2_Kill_Tag = cmdApplicationTag.KillTag
+    Read_Tag_Data = cmdApplicationTag.ReadTagData
+    Get_Tag_ID_Buffer = cmdApplicationTag.GetTagBuffer
+    Get_Number_Tags_In_Buffer = cmdApplicationTag.GetTagBuffer
+    Clear_Tag_ID_Buffer = cmdApplicationTag.ClearTagBuffer
+    Get_Antenna_Port = cmdGetApplication.GetAntennaConfiguration
+    Get_Read_Tx_Power = cmdGetApplication.GetReadTxPower
+    Get_Tag_Protocol = cmdGetApplication.GetCurrentTagProtocol
+    Get_Write_Tx_Power = cmdGetApplication.GetWriteTxPower
+    Get_Frequency_Hop_Table = cmdGetApplication.GetFrequencyHopTable
+    Get_User_GPI = cmdGetApplication.GetUserGPIOInputs
+    Get_Region = cmdGetApplication.GetCurrentRegion
+    Get_Power_Mode = cmdGetApplication.GetPowerMode
+    Get_User_Mode = cmdGetApplication.GetUserMode
+    Get_Reader_Configuration = cmdGetApplication.GetReaderConfiguration
+    Get_Protocol_Configuration = cmdGetApplication.GetProtocolConfiguration
+    Get_Protocol_Statistics = cmdGetApplication.GetReaderStatistics
+    Get_Protocol_List = cmdGetApplication.GetAvailableProtocols
+    Get_Available_Regions = cmdGetApplication.GetAvailableRegions
+    Get_Reader_Temperature = cmdGetApplication.GetCurrentTemperature
+    Set_Antenna_Port = cmdSetApplication.SetAntennaPort
+    Set_Read_Tx_Power = cmdSetApplication.SetReadTxPower
+    Set_Tag_Protocol = cmdSetApplication.SetCurrentTagProtocol
+    Set_Write_Tx_Power = cmdSetApplication.SetWriteTxPower
+    Set_Frequency_Hop_Table = cmdSetApplication.SetFrequencyHopTable
+    Set_User_GPO = cmdSetApplication.SetUserGPIOOutPuts
+    Set_Region = cmdSetApplication.SetCurrentRegion
+    Set_Power_Mode = cmdSetApplication.SetPowerMode
+    Set_User_Mode = cmdSetApplication.SetUserMode
+    Set_Reader_Configuration = cmdSetApplication.SetReaderConfiguration
+    Set_Protocol_Configuration = cmdSetApplication.SetProtocolConfiguration
 End Enum
 
 Public Enum cmdApplicationTag As Byte

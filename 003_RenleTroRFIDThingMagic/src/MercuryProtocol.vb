@@ -37,6 +37,14 @@ Partial Public Class MercuryFrame
         Me.New(CByte(0), CUShort(0))
     End Sub
 
+    Protected Sub New(ByVal CmdCode As Byte)
+        Me.New(CmdCode, New Byte() {})
+    End Sub
+
+    Protected Sub New(ByVal CmdCode As Byte, ByVal Status As UShort)
+        Me.New(CmdCode, Status, New Byte() {})
+    End Sub
+
     Protected Sub New(ByVal CmdCode As Byte, ByVal Data() As Byte)
         Initialize(False, CmdCode, 0, Data)
     End Sub
@@ -219,8 +227,9 @@ Partial Public Class MercuryFrame
         If DataLen > Reader.Length - Reader.Position - 2L Then Return Nothing
 
         Frame.mData = Reader.ReadBytes(DataLen)
-        ' Moves past the two CRC bytes so that the remainder starts at the next frame.
-        Reader.ReadUInt16()
+        ' Moves past the two CRC bytes so that the remainder starts at the next frame, checking
+        ' them against the bytes from the length byte through the data.
+        Dim CrcOk As Boolean = (Reader.ReadUInt16() = CalcCRC(Data, 1, CInt(Reader.Position) - 3))
 
         Dim Remaining As Integer = CInt(Reader.Length - Reader.Position)
         ' When nothing is left this gives an empty array rather than Nothing, which ends the
@@ -230,7 +239,8 @@ Partial Public Class MercuryFrame
             Array.Copy(Data, CInt(Reader.Position), Rest, 0, Remaining)
         End If
         Data = Rest
-        Return Frame
+        ' A frame whose CRC does not match is dropped from the buffer and not returned.
+        Return If(CrcOk, Frame, Nothing)
     End Function
 
 End Class
@@ -440,7 +450,7 @@ Public Class MercuryProtocol
         ''' A ManualResetEvent stays signaled until Reset, which TxCommand does before each
         ''' send.
         ''' </summary>
-        Public [Event] As Threading.ManualResetEvent = New Threading.ManualResetEvent(False)
+        Public [Event] As System.Threading.ManualResetEvent = New System.Threading.ManualResetEvent(False)
         Public RxFrame As MercuryFrame = Nothing
 
         Public Sub [Set](ByVal RxFrame As MercuryFrame)
