@@ -59,7 +59,7 @@ Public Class PtyLink
     Public Sub New(ByVal Reader As MercuryReader, ByVal LinkPath As String)
         mReader = Reader
         mMaster = posix_openpt(O_RDWR Or O_NOCTTY)
-        If mMaster < 0 OrElse grantpt(mMaster) <> 0 OrElse unlockpt(mMaster) <> 0 Then Throw New IOException("No pseudo-terminal: " & Marshal.GetLastWin32Error())
+        If mMaster < 0 OrElse grantpt(mMaster) <> 0 OrElse unlockpt(mMaster) <> 0 Then Throw New IOException("No pseudo-terminal could be opened")
         SlavePath = Marshal.PtrToStringAnsi(ptsname(mMaster))
         ' The slave is kept open here so the master never sees a hang-up while the program has its
         ' port closed; raw mode until the program sets its own line settings.
