@@ -7,6 +7,7 @@
 ''' </summary>
 Public Enum AntennaSelection As UShort
     CONFIGURED_ANTENNA = 0
+    [Single] = CONFIGURED_ANTENNA
     ANTENNA_1_THEN_2 = 1
     ANTENNA_2_THEN_1 = 2
     CONFIGURED_LIST = 3
@@ -86,6 +87,8 @@ Public Enum Gen2ProtocolParameter As Byte
     LinkFrequency = 16
     Tari = 17
     QAlgorithm = 18
+    ToggleTarget = Target
+    InitialQValue = QAlgorithm
     BAP = 19
 End Enum
 
@@ -141,6 +144,8 @@ Public Enum MetaDataFlags As UShort
     ''' BRAND_IDENTIFIER (4096) is not part of it and has to be Or'ed in on its own.
     ''' </summary>
     ALL = 12287
+    AllData = ALL
+    UserData = TagData
 End Enum
 
 ''' <summary>
@@ -206,13 +211,16 @@ End Enum
 
 Public Enum ReaderConfigCode As Byte
     Unique_By_Antenna = 0
+    N = Unique_By_Antenna
     Transmit_Power_Save = 1
+    PowerMode = Transmit_Power_Save
     Extended_EPC = 2
     Antenna_Control_GPIO = 3
     Safety_Antenna_Check = 4
     Safety_Temperature_Check = 5
     Record_Highest_RSSI = 6
     Unique_By_Data = 8
+    M = Unique_By_Data
     RSSI_In_dBm = 9
     Self_Jammer_Cancellation = 10
     Product_Group_Id = 18
