@@ -184,6 +184,21 @@ Public Class CoreClientControl
     End Sub
 
     ''' <summary>
+    ''' EndPointName names the client endpoint in the application configuration; SerialNo is the
+    ''' station's serial number, sent as its AppID. The first client is built here, so the worker
+    ''' authenticates on its first pass.
+    ''' </summary>
+    Public Sub New(ByVal EndPointName As String, ByVal SerialNo As String)
+        m_ReloadNeeded = New System.Threading.ManualResetEvent(False)
+        m_ReConnect = New System.Threading.ManualResetEvent(False)
+        m_DoPost = New System.Threading.ManualResetEvent(False)
+        m_StationStatus = New StationStatus()
+        m_AuthRsp = New CoreAuthResponse(ErrorCode.Unknown, "")
+        SetProperties(EndPointName, SerialNo)
+        If m_InstanceContext IsNot Nothing Then m_CoreClient = New CoreClient(m_InstanceContext, m_EndpointName)
+    End Sub
+
+    ''' <summary>
     ''' Only records the new settings and signals the worker. The old client keeps running until
     ''' the next worker pass resets it and builds a new one from m_EndpointName.
     ''' </summary>
@@ -1096,7 +1111,7 @@ Public Class CoreClientControl
         m_ControlUpTime = DateTime.Now
         m_LastForcedErrorDte = DateTime.Now.Subtract(New TimeSpan(0, 0, 10))
         ' Loads observations left on disk by an earlier run so they are sent before new ones.
-        m_ObsStore.Load()
+        m_ObsStore.OpenDatabase()
 
         Dim ic As Integer = 0
         ' Any of these ends the wait at the end of a pass early: a status request, a newly
@@ -1237,10 +1252,10 @@ Public Class CoreClientControl
                             ' later pass.
                             While Not m_ObsStore.IsEmpty AndAlso (ic <= 25)
                                 ic = ic + 1
-                                If m_ObsStore.Peek(cleared, oneObs) Then
+                                If m_ObsStore.GetLastRecord(cleared, oneObs) Then
                                     DoDeactivate(oneObs, rsp)
                                     If (rsp IsNot Nothing) AndAlso (Not rsp.IsError) Then
-                                        m_ObsStore.UpdatePosition(cleared)
+                                        m_ObsStore.RemoveRecord(cleared)
                                     End If
                                 End If
                             End While
@@ -1295,7 +1310,7 @@ Public Class CoreClientControl
 
         While (Not m_LocalQue.IsEmpty) AndAlso (i <= IterMax)
             i = i + 1
-            m_ObsStore.Enqueue(m_LocalQue.Dequeue)
+            m_ObsStore.Store(m_LocalQue.Dequeue)
         End While
         Return i
     End Function

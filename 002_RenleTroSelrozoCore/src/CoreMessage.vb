@@ -66,7 +66,7 @@ Public MustInherit Class CoreMessage
     ''' </summary>
     Public ReadOnly Property IsTxError As Boolean
         Get
-            Return ErrCode >= ErrorCode.SQLError
+            Return ErrCode >= ErrorCode.DatabaseError
         End Get
     End Property
 

@@ -4,7 +4,7 @@ Imports System.Runtime.Serialization
 <Serializable(), DataContract(), _
  System.Diagnostics.DebuggerDisplay("{ToString(),nq}")> _
 Public Class PhysInvDetail
-    Inherits RenleTro.Selrozo.CoreMessage
+    Inherits RenleTro.Selrozo.Core.CoreMessage
 
     <Runtime.Serialization.DataMember(Order:=0)> Public Idx As Int64
     <Runtime.Serialization.DataMember(Order:=1)> Public InventoryId As String

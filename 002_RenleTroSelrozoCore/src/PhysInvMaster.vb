@@ -7,7 +7,7 @@ Imports System.Runtime.Serialization
 <Serializable(), DataContract(), _
  System.Diagnostics.DebuggerDisplay("{ToString(),nq}")> _
 Public Class PhysInvMaster
-    Inherits RenleTro.Selrozo.CoreMessage
+    Inherits RenleTro.Selrozo.Core.CoreMessage
 
     <Runtime.Serialization.DataMember(Order:=0)> Public InventoryId As String
     <Runtime.Serialization.DataMember(Order:=1)> Public InventoryDate As Date

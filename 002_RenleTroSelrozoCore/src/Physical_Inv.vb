@@ -7,7 +7,7 @@ Imports System.Runtime.Serialization
 <Serializable(), DataContract(), _
  System.Diagnostics.DebuggerDisplay("{ToString(),nq}")> _
 Public Class Physical_Inv
-    Inherits RenleTro.Selrozo.CoreMessage
+    Inherits RenleTro.Selrozo.Core.CoreMessage
 
     <Runtime.Serialization.DataMember(IsRequired:=True, Order:=0)> Public PhysInvMstr As PhysInvMaster
     <Runtime.Serialization.DataMember(IsRequired:=True, Order:=1)> Public PhysInvDtl As Generic.List(Of PhysInvDetail)

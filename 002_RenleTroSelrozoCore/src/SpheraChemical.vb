@@ -3,7 +3,7 @@ Imports System.Runtime.Serialization
 <Serializable(), DataContract(), _
  System.Diagnostics.DebuggerDisplay("{ToString(),nq}")> _
 Public Class SpheraChemical
-    Inherits RenleTro.Selrozo.CoreMessage
+    Inherits RenleTro.Selrozo.Core.CoreMessage
 
     <Runtime.Serialization.DataMember(Order:=0)> Public RecordId As Int64
     <Runtime.Serialization.DataMember(Order:=1)> Public SpheraID As Int32

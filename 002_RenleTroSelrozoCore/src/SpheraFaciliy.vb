@@ -3,7 +3,7 @@ Imports System.Runtime.Serialization
 <Serializable(), DataContract(), _
  System.Diagnostics.DebuggerDisplay("{ToString(),nq}")> _
 Public Class SpheraFaciliy
-    Inherits RenleTro.Selrozo.CoreMessage
+    Inherits RenleTro.Selrozo.Core.CoreMessage
 
     ''' <summary>
     ''' RecordId is Int32 here, while the other Sphera records use Int64.
