@@ -179,17 +179,42 @@ Public Class CoreClient : Inherits System.ServiceModel.DuplexClientBase(Of Renle
     ''' from these surface when the task is awaited, not at the call.
     ''' </summary>
     Public Function GetSpheraMaterial(AuthToken As String, Facility As Integer, SpheraId As Integer) As Task(Of SpheraChemical) Implements ICoreService.GetSpheraMaterial
-        Return MyBase.Channel.GetSpheraMaterial(AuthToken, Facility, SpheraId)
+        Return Sphera(Function(c) c.GetSpheraMaterial(AuthToken, Facility, SpheraId))
     End Function
     Public Function GetSpheraFacilities(AuthToken As String) As Task(Of SpheraFacilityListResponse) Implements ICoreService.GetSpheraFacilities
-        Return MyBase.Channel.GetSpheraFacilities(AuthToken)
+        Return Sphera(Function(c) c.GetSpheraFacilities(AuthToken))
     End Function
     Public Function GetSpheraChemAreas(AuthToken As String, Facility As Integer) As Task(Of SpheraChemAreaListResponse) Implements ICoreService.GetSpheraChemAreas
-        Return MyBase.Channel.GetSpheraChemAreas(AuthToken, Facility)
+        Return Sphera(Function(c) c.GetSpheraChemAreas(AuthToken, Facility))
     End Function
     Public Function GetSpheraUsers(AuthToken As String) As Task(Of SpheraUserListResponse) Implements ICoreService.GetSpheraUsers
-        Return MyBase.Channel.GetSpheraUsers(AuthToken)
+        Return Sphera(Function(c) c.GetSpheraUsers(AuthToken))
+    End Function
+
+    ''' <summary>
+    ''' Mono's WCF client never completes a Task-returning operation (the reply arrives, the task
+    ''' stays waiting), so the four Sphera calls go out through ICoreServiceSphera, the same
+    ''' operations in their synchronous form, on a channel of this client's binding and address.
+    ''' </summary>
+    Private Function Sphera(Of T)(ByVal Op As Func(Of ICoreServiceSphera, T)) As Task(Of T)
+        Return Task.Run(Function()
+                            Using f As New ChannelFactory(Of ICoreServiceSphera)(Endpoint.Binding, Endpoint.Address)
+                                Return Op(f.CreateChannel())
+                            End Using
+                        End Function)
     End Function
 
 
 End Class
+
+''' <summary>
+''' The Sphera operations of ICoreService as they are on the wire: same contract name, actions and
+''' messages, answered synchronously.
+''' </summary>
+<ServiceContract(Name:="ICoreService")>
+Public Interface ICoreServiceSphera
+    <OperationContract()> Function GetSpheraMaterial(ByVal AuthToken As String, ByVal Facility As Integer, ByVal SpheraId As Integer) As SpheraChemical
+    <OperationContract()> Function GetSpheraFacilities(ByVal AuthToken As String) As SpheraFacilityListResponse
+    <OperationContract()> Function GetSpheraChemAreas(ByVal AuthToken As String, ByVal Facility As Integer) As SpheraChemAreaListResponse
+    <OperationContract()> Function GetSpheraUsers(ByVal AuthToken As String) As SpheraUserListResponse
+End Interface

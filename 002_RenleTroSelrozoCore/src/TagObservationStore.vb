@@ -389,7 +389,7 @@ Friend Class TagObservationStore
                             AsValueString(pBufferedData.Antenna),
                             AsValueString(pBufferedData.RSSI),
                             AsValueString(pBufferedData.StationName, 20, False),
-                            AsValueString(pBufferedData.ObsTypeAsString, 5, False),
+                            AsValueString(pBufferedData.ObsTypeAsString, 20, False),
                             AsValueString(pBufferedData.UserId, 10, True),
                             AsValueString(pBufferedData.TagFilterValue),
                             AsValueString(pBufferedData.TagType),
@@ -442,14 +442,14 @@ Friend Class TagObservationStore
                             ' stored -1 therefore looks the same as NULL.
                             pBufferedData.ObservationTime = GetDateValue(vResultReader("Timestamp"), DateTime.MinValue)
                             Dim vEPCData As String = GetStringValue(vResultReader("TagEPC"), Nothing)
-                            EPCEncodingFactory.TryParse(vEPCData, pBufferedData.TagId)
+                            pBufferedData.EPCData = vEPCData
                             pBufferedData.SerializedTID = GetStringValue(vResultReader("TagTID"), "")
                             pBufferedData.Antenna = GetIntegerValue(vResultReader("Antenna"), -1)
                             pBufferedData.RSSI = GetIntegerValue(vResultReader("RSSI"), -1)
                             pBufferedData.StationName = GetStringValue(vResultReader("StationName"), "")
-                            ' ObsType is NOT NULL, and CChar keeps only the first character of
-                            ' the stored text.
-                            pBufferedData.SetObsType(CChar(vResultReader("ObsType")))
+                            ' ObsType is NOT NULL and is read back whole, as ObsTypeAsString
+                            ' wrote it.
+                            pBufferedData.SetObsType(GetStringValue(vResultReader("ObsType"), ""))
                             pBufferedData.UserId = GetStringValue(vResultReader("UserId"), "")
                             ' CShort throws for values outside the Int16 range. The catch
                             ' below then makes the read report False.
