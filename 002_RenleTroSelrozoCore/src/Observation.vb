@@ -152,6 +152,8 @@ Public Class Observation
                 Return "STR_7992"
             Case ObservationType.Unknown
                 Return "STR_8004"
+            Case ObservationType.TagDelete
+                Return "TagDelete"
             Case Else
                 Return "STR_8016"
         End Select
@@ -179,6 +181,8 @@ Public Class Observation
                 ObsType = ObservationType.Consumed
             Case "STR_8004"
                 ObsType = ObservationType.Unknown
+            Case "TagDelete"
+                ObsType = ObservationType.TagDelete
             Case Else
                 ObsType = ObservationType.Unknown
         End Select
@@ -253,6 +257,12 @@ Public Class Observation
         Transfer = 2
         Visibility = 3
         Consumed = 4
+        ' The Lab Monitor's names: a printed tag initializes its asset, an item move is a
+        ' transfer and an item delete is consumed. A tag delete (killed tag) retires the asset.
+        TagPrint = Initialize
+        ItemMove = Transfer
+        ItemDelete = Consumed
+        TagDelete = 5
     End Enum
 
 End Class
