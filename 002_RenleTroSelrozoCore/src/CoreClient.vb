@@ -209,7 +209,9 @@ End Class
 
 ''' <summary>
 ''' The Sphera operations of ICoreService as they are on the wire: same contract name, actions and
-''' messages, answered synchronously.
+''' messages, answered synchronously. Mono's service side does not write a Task's result either,
+''' so a service hosted on Mono serves these four through this contract: it removes them from its
+''' ICoreService endpoint's contract and adds an ICoreServiceSphera endpoint at the same address.
 ''' </summary>
 <ServiceContract(Name:="ICoreService")>
 Public Interface ICoreServiceSphera
