@@ -344,7 +344,7 @@ Class ControlApp
 
     Protected Overrides Sub OnCreateMainForm()
         Application.EnableVisualStyles()
-        Me.MainForm = New frmMain
+        Me.MainForm = My.Forms.frmMain
 
     End Sub
 

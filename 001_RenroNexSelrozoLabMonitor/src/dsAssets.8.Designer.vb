@@ -330,7 +330,7 @@ Partial Public Class dsAssets
         
         <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
-        Public Sub AddtblPhysInvMasterRow(ByVal row As tblPhysInvMasterRow)
+        Public Overloads Sub AddtblPhysInvMasterRow(ByVal row As tblPhysInvMasterRow)
             Me.Rows.Add(row)
         End Sub
         

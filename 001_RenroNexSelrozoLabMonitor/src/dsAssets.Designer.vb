@@ -428,6 +428,22 @@ Partial Public Class dsAssets
         Return type
     End Function
     
+    Public Delegate Sub AssetMasterRowChangeEventHandler(ByVal sender As Object, ByVal e As AssetMasterRowChangeEvent)
+    
+    Public Delegate Sub tblFacilitiesRowChangeEventHandler(ByVal sender As Object, ByVal e As tblFacilitiesRowChangeEvent)
+    
+    Public Delegate Sub tblChemAreaRowChangeEventHandler(ByVal sender As Object, ByVal e As tblChemAreaRowChangeEvent)
+    
+    Public Delegate Sub tblUOMRowChangeEventHandler(ByVal sender As Object, ByVal e As tblUOMRowChangeEvent)
+    
+    Public Delegate Sub tblReportRowChangeEventHandler(ByVal sender As Object, ByVal e As tblReportRowChangeEvent)
+    
+    Public Delegate Sub tblRptActivityRowChangeEventHandler(ByVal sender As Object, ByVal e As tblRptActivityRowChangeEvent)
+    
+    Public Delegate Sub tblPhysInvMasterRowChangeEventHandler(ByVal sender As Object, ByVal e As tblPhysInvMasterRowChangeEvent)
+    
+    Public Delegate Sub tblPhysInvDetailRowChangeEventHandler(ByVal sender As Object, ByVal e As tblPhysInvDetailRowChangeEvent)
+    
     '''<summary>
     '''Represents the strongly named DataTable class.
     '''</summary>

@@ -11,7 +11,7 @@ Partial Public Class dsAssets
         ''' DebuggerNonUserAttribute makes the debugger step over these accessors by default. A
         ''' StrongTypingException raised here therefore shows up at the calling line.
         ''' </summary>
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property SpheraName() As String
             Get
@@ -35,7 +35,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property CasNumber() As String
             Get
@@ -50,7 +50,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property FromFacility() As String
             Get
@@ -65,7 +65,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property FromFacilityName() As String
             Get
@@ -80,7 +80,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property FromChemArea() As String
             Get
@@ -95,7 +95,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property FromChemAreaName() As String
             Get
@@ -110,7 +110,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property Notes() As String
             Get
@@ -125,7 +125,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsRecIdNull() As Boolean
             ' This returns True only for DBNull. Zero or an empty string stored in the column
@@ -133,7 +133,7 @@ Partial Public Class dsAssets
             Return Me.IsNull(Me.tabletblRptActivity.RecIdColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetRecIdNull()
             ' Convert.DBNull is the same value as DBNull.Value. After this call IsRecIdNull
@@ -141,7 +141,7 @@ Partial Public Class dsAssets
             Me(Me.tabletblRptActivity.RecIdColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsObservationTimeNull() As Boolean
             ' Use this test before reading ObservationTime as a typed value, since a DBNull cannot
@@ -149,14 +149,14 @@ Partial Public Class dsAssets
             Return Me.IsNull(Me.tabletblRptActivity.ObservationTimeColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetObservationTimeNull()
             ' This stores DBNull, so the column reads as empty until a new value is assigned.
             Me(Me.tabletblRptActivity.ObservationTimeColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsRFIDEPCNull() As Boolean
             ' This returns True only when RFIDEPC holds DBNull. It says nothing about whether a
@@ -164,13 +164,13 @@ Partial Public Class dsAssets
             Return Me.IsNull(Me.tabletblRptActivity.RFIDEPCColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetRFIDEPCNull()
             Me(Me.tabletblRptActivity.RFIDEPCColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsRFIDTIDNull() As Boolean
             ' This checks RFIDTID on its own, separately from RFIDEPC. A row may have one of the
@@ -178,49 +178,49 @@ Partial Public Class dsAssets
             Return Me.IsNull(Me.tabletblRptActivity.RFIDTIDColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetRFIDTIDNull()
             Me(Me.tabletblRptActivity.RFIDTIDColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsStationNameNull() As Boolean
             Return Me.IsNull(Me.tabletblRptActivity.StationNameColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetStationNameNull()
             Me(Me.tabletblRptActivity.StationNameColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsObsTypeNull() As Boolean
             Return Me.IsNull(Me.tabletblRptActivity.ObsTypeColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetObsTypeNull()
             Me(Me.tabletblRptActivity.ObsTypeColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsTagTypeNull() As Boolean
             Return Me.IsNull(Me.tabletblRptActivity.TagTypeColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetTagTypeNull()
             Me(Me.tabletblRptActivity.TagTypeColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsFacilityNull() As Boolean
             ' This test uses the activity table's Facility column. The method of the same name on
@@ -228,49 +228,49 @@ Partial Public Class dsAssets
             Return Me.IsNull(Me.tabletblRptActivity.FacilityColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetFacilityNull()
             Me(Me.tabletblRptActivity.FacilityColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsFacilityNameNull() As Boolean
             Return Me.IsNull(Me.tabletblRptActivity.FacilityNameColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetFacilityNameNull()
             Me(Me.tabletblRptActivity.FacilityNameColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsChemAreaNull() As Boolean
             Return Me.IsNull(Me.tabletblRptActivity.ChemAreaColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetChemAreaNull()
             Me(Me.tabletblRptActivity.ChemAreaColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsChemAreaNameNull() As Boolean
             Return Me.IsNull(Me.tabletblRptActivity.ChemAreaNameColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetChemAreaNameNull()
             Me(Me.tabletblRptActivity.ChemAreaNameColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsSpheraIdNull() As Boolean
             ' SpheraId and SpheraName are tested and cleared separately. One can be empty while
@@ -278,19 +278,19 @@ Partial Public Class dsAssets
             Return Me.IsNull(Me.tabletblRptActivity.SpheraIdColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetSpheraIdNull()
             Me(Me.tabletblRptActivity.SpheraIdColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsSpheraNameNull() As Boolean
             Return Me.IsNull(Me.tabletblRptActivity.SpheraNameColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetSpheraNameNull()
             ' After this call the SpheraName getter throws StrongTypingException until a value is
@@ -298,13 +298,13 @@ Partial Public Class dsAssets
             Me(Me.tabletblRptActivity.SpheraNameColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsCasNumberNull() As Boolean
             Return Me.IsNull(Me.tabletblRptActivity.CasNumberColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetCasNumberNull()
             ' Clearing CasNumber makes its getter throw. Check IsCasNumberNull before reading in
@@ -312,7 +312,7 @@ Partial Public Class dsAssets
             Me(Me.tabletblRptActivity.CasNumberColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsFromFacilityNull() As Boolean
             ' The From columns describe the source side of a move. Each one is checked for DBNull
@@ -320,19 +320,19 @@ Partial Public Class dsAssets
             Return Me.IsNull(Me.tabletblRptActivity.FromFacilityColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetFromFacilityNull()
             Me(Me.tabletblRptActivity.FromFacilityColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsFromFacilityNameNull() As Boolean
             Return Me.IsNull(Me.tabletblRptActivity.FromFacilityNameColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetFromFacilityNameNull()
             ' Clearing FromFacilityName leaves FromFacility as it was. The code and the name are
@@ -340,32 +340,32 @@ Partial Public Class dsAssets
             Me(Me.tabletblRptActivity.FromFacilityNameColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsFromChemAreaNull() As Boolean
             Return Me.IsNull(Me.tabletblRptActivity.FromChemAreaColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetFromChemAreaNull()
             Me(Me.tabletblRptActivity.FromChemAreaColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsFromChemAreaNameNull() As Boolean
             Return Me.IsNull(Me.tabletblRptActivity.FromChemAreaNameColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetFromChemAreaNameNull()
             ' Clearing FromChemAreaName does not touch FromChemArea.
             Me(Me.tabletblRptActivity.FromChemAreaNameColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsNotesNull() As Boolean
             ' Notes may hold DBNull. Test here before reading, because the Notes getter throws
@@ -373,7 +373,7 @@ Partial Public Class dsAssets
             Return Me.IsNull(Me.tabletblRptActivity.NotesColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetNotesNull()
             ' Clearing Notes marks the row modified, like any other column write.
@@ -387,7 +387,7 @@ Partial Public Class dsAssets
     Partial Public Class tblPhysInvMasterRow
         Inherits Global.System.Data.DataRow
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Friend Sub New(ByVal rb As Global.System.Data.DataRowBuilder)
             ' MyBase.New has to come first, because the base DataRow constructor attaches the row
@@ -400,7 +400,7 @@ Partial Public Class dsAssets
             Me.tabletblPhysInvMaster = CType(Me.Table,tblPhysInvMasterDataTable)
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property InventoryId() As String
             Get
@@ -413,7 +413,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property InventoryDate() As Date
             Get
@@ -431,7 +431,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property InventoriedBy() As String
             Get
@@ -448,7 +448,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property Facility() As Integer
             Get
@@ -468,7 +468,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property FacilityName() As String
             Get
@@ -483,7 +483,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property ChemArea() As Integer
             Get
@@ -500,7 +500,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property ChemAreaName() As String
             Get
@@ -515,7 +515,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property PhysInvStatus() As String
             Get
@@ -530,7 +530,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property DateDownLoad() As Date
             Get
@@ -547,7 +547,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Property DateUpLoad() As Date
             Get
@@ -564,7 +564,7 @@ Partial Public Class dsAssets
             End Set
         End Property
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsInventoryDateNull() As Boolean
             ' Call this before reading InventoryDate. The getter throws on DBNull rather than
@@ -572,27 +572,27 @@ Partial Public Class dsAssets
             Return Me.IsNull(Me.tabletblPhysInvMaster.InventoryDateColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetInventoryDateNull()
             ' After this the InventoryDate getter throws until a new Date is assigned.
             Me(Me.tabletblPhysInvMaster.InventoryDateColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsInventoriedByNull() As Boolean
             ' This returns True only for DBNull. An empty name string is treated as present.
             Return Me.IsNull(Me.tabletblPhysInvMaster.InventoriedByColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetInventoriedByNull()
             Me(Me.tabletblPhysInvMaster.InventoriedByColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsFacilityNull() As Boolean
             ' This checks the inventory table's Facility column. Call it before reading Facility,
@@ -600,7 +600,7 @@ Partial Public Class dsAssets
             Return Me.IsNull(Me.tabletblPhysInvMaster.FacilityColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetFacilityNull()
             ' This stores DBNull in Facility. FacilityName keeps its value, so clear it separately
@@ -608,20 +608,20 @@ Partial Public Class dsAssets
             Me(Me.tabletblPhysInvMaster.FacilityColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsFacilityNameNull() As Boolean
             Return Me.IsNull(Me.tabletblPhysInvMaster.FacilityNameColumn)
         End Function
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Sub SetFacilityNameNull()
             ' This clears only the name. Facility keeps its number.
             Me(Me.tabletblPhysInvMaster.FacilityNameColumn) = Global.System.Convert.DBNull
         End Sub
         
-        <Global.System.Diagnostics.DebuggerNonUserAttribute(),  _
+        <Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
          Global.System.CodeDom.Compiler.GeneratedCodeAttribute("System.Data.Design.TypedDataSetGenerator", "17.0.0.0")>  _
         Public Function IsChemAreaNull() As Boolean
             ' Call this before reading ChemArea, since an empty area throws rather than reading as

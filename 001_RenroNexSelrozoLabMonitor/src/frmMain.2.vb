@@ -22,7 +22,7 @@ Partial Public Class frmMain
     ''' Runs only at run time; in the designer the form must open without touching the reader,
     ''' config or logger.
     ''' </summary>
-    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
         If Not (App.InDesigner()) Then
             Try
                 Me.SetRunMode(RunModes.Initializing)
@@ -72,13 +72,13 @@ Partial Public Class frmMain
         End If
     End Sub
 
-    Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Applies Initializing a second time, now that the form is visible. RunMode_Last also
         ' becomes Initializing.
         SetRunMode(RunModes.Initializing)
     End Sub
 
-    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
 
         Dim stpw As New System.Diagnostics.Stopwatch()
 

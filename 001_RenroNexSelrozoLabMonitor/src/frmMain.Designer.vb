@@ -231,7 +231,7 @@ Partial Class frmMain
         Me.lblCoreStatus.Name = "lblCoreStatus"
         Me.lblCoreStatus.Size = New System.Drawing.Size(168, 60)
         Me.lblCoreStatus.TabIndex = 92
-        Me.lblCoreStatus.Tag = "NotCheck"
+        Me.lblCoreStatus.Tag = "Core {0}"
         Me.lblCoreStatus.Text = "API Connection Status"
         Me.lblCoreStatus.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
         '

@@ -54,10 +54,10 @@ Public Class frmOptions
         ' Only SHA-256 strings are compared and stored, never the plain text. The change is
         ' written at once, whether the dialog later ends with OK or Cancel. Write also persists
         ' any facility or area already picked here. Two empty new entries match and are accepted.
-        If RenleTro.Utility.Security.EncryptStringSHA256(txtCurrentPassword.Text) = App.Configuration.InstalledResourceCode Then
+        If Security.EncryptStringSHA256(txtCurrentPassword.Text) = App.Configuration.InstalledResourceCode Then
             'Password match
             If txtNewPassword1.Text = txtNewPassword2.Text Then
-                App.Configuration.InstalledResourceCode = RenleTro.Utility.Security.EncryptStringSHA256(txtNewPassword1.Text)
+                App.Configuration.InstalledResourceCode = Security.EncryptStringSHA256(txtNewPassword1.Text)
                 App.Configuration.Write()
                 txtCurrentPassword.Text = Nothing
                 txtNewPassword1.Text = Nothing
@@ -74,10 +74,10 @@ Public Class frmOptions
 
     Private Sub btnSetNewPassword2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSetNewPassword2.Click
         ' Same rules as the first password, against InstalledResourceCode2.
-        If RenleTro.Utility.Security.EncryptStringSHA256(txtPassword2Current.Text) = App.Configuration.InstalledResourceCode2 Then
+        If Security.EncryptStringSHA256(txtPassword2Current.Text) = App.Configuration.InstalledResourceCode2 Then
             'Password match
             If txtPassword2New1.Text = txtPassword2New2.Text Then
-                App.Configuration.InstalledResourceCode2 = RenleTro.Utility.Security.EncryptStringSHA256(txtPassword2New1.Text)
+                App.Configuration.InstalledResourceCode2 = Security.EncryptStringSHA256(txtPassword2New1.Text)
                 App.Configuration.Write()
                 txtPassword2Current.Text = Nothing
                 txtPassword2New1.Text = Nothing

@@ -1,3 +1,4 @@
+#If _MyType = "WindowsForms" Then
 Namespace My
 
     Partial Friend Class MyApplication
@@ -23,3 +24,4 @@ Namespace My
         End Function
     End Class
 End Namespace
+#End If
