@@ -7,6 +7,13 @@ Module DataManager
 
 #Region "Methods AssetMaster"
     ''' <summary>
+    ''' Makes sure frmMain's dataset, which the grids, combos and reports bind to, exists.
+    ''' </summary>
+    Public Sub InitializeDataAdapters()
+        If My.Forms.frmMain.ds_Assets Is Nothing Then My.Forms.frmMain.ds_Assets = New dsAssets()
+    End Sub
+
+    ''' <summary>
     ''' No Try block here, so exceptions from the service call or the lookups reach the caller.
     ''' </summary>
     Public Function GetAssetMaster_All() As Boolean

@@ -223,6 +223,34 @@ Public Class MXeControl
 
 #End Region
 
+#Region "Creators"
+
+    ''' <summary>
+    ''' A reader on the serial port ComPort (for example "COM9" or "/dev/pts/3"). The worker
+    ''' thread connects it after Start and reconnects it while it is disconnected.
+    ''' </summary>
+    Public Sub New(ByVal ComPort As String)
+        Me.mComPort = ComPort
+        Me.mWakeupInterval = DEFAULT_WAKEUP_INTERVAL_MS
+        Me.mAntenna = Antennas.One
+        Me.mGen2Session = C1G2.Session.S0
+        Me.mGen2Target = C1G2.Target.A
+        Me.mGen2StartingQ = 1
+        Me.mCurrentState = CtrlState.Stopped
+        Me.mEventQueue = New BlockingQueue(Of CtrlEvent)(100)
+        Me.mKillTagEvent = New ManualResetEvent(False)
+        Me.mPollReaderEvent = New ManualResetEvent(False)
+        Me.mWriteTagEvent = New ManualResetEvent(False)
+        Me.mReadTagStopped = New AutoResetEvent(False)
+        Me.mKillTagStopped = New AutoResetEvent(False)
+        Me.mWriteTagStopped = New AutoResetEvent(False)
+        Me.mProcessTimeOutTimer = New System.Threading.Timer(AddressOf ProcessTimeOutEvent, Nothing, Timeout.Infinite, Timeout.Infinite)
+        ' The reader's usual rate first, then the others it can be left at.
+        Me.BaudRateList = New List(Of Integer) From {BaudRates.Baud_115200, BaudRates.Baud_9600, BaudRates.Baud_57600, BaudRates.Baud_38400, BaudRates.Baud_19200, BaudRates.Baud_230400, BaudRates.Baud_460800}
+    End Sub
+
+#End Region
+
 #Region "Commands"
 
     Public Class TagActivity

@@ -160,6 +160,16 @@ Public Class AppConfig
     ''' </summary>
     Public Property ChemAreaFile As String
 
+    ''' <summary>
+    ''' This build is the demo edition: the activity reports stay off. Read-only, so it is not
+    ''' stored in or read from the configuration file.
+    ''' </summary>
+    Public ReadOnly Property DemoMode As Boolean
+        Get
+            Return True
+        End Get
+    End Property
+
     Public Overloads Sub SetDefaults()
         InstalledResourceCode = "Ford1"
         VerboseLoggingEnabled = dfltverboselogging
@@ -274,6 +284,14 @@ Public Class App
     End Sub
 
 #End Region
+
+    ''' <summary>
+    ''' True while a form is opened by the Windows Forms designer, where the reader, the
+    ''' configuration and the logger must not be touched.
+    ''' </summary>
+    Public Shared Function InDesigner() As Boolean
+        Return System.ComponentModel.LicenseManager.UsageMode = System.ComponentModel.LicenseUsageMode.Designtime
+    End Function
 
 End Class
 

@@ -50,7 +50,7 @@ Partial Public Class frmMain
                 GetSerialNbrs()
                 InitializeRFIDReader()
 
-                Encoding_UTF8 = New UTF8Encoding()
+                mEncoding = New UTF8Encoding()
                 ds_Assets = New dsAssets()
                 gcChemicals.DataSource = ds_Assets
                 gcChemicals.DataMember = "AssetMaster"
@@ -111,9 +111,9 @@ Partial Public Class frmMain
                         ' Either product ID counts as the reader. When several devices match, each
                         ' one overwrites the setting, so the last match in the list is kept.
                         If device.ID = M6e_DevKit_PID Or device.ID = 67348009 Then
-                            ReaderSerialNbr = device.SerialNumber
+                            mRFID_Serial = device.SerialNumber
 
-                            App.Configuration.RFIDReaderSerialNbr = ReaderSerialNbr
+                            App.Configuration.RFIDReaderSerialNbr = mRFID_Serial
                             App.Configuration.Write()
 
                         End If
@@ -134,12 +134,12 @@ Partial Public Class frmMain
     ''' </summary>
     Private Sub SetRunMode(ByVal newVal As RunModes)
 
-        ValidateRunMode(RunMode_Current)
+        ValidateRunMode(currentMode)
 
-        RunMode_Last = RunMode_Current
+        previousMode = currentMode
 
         ExecuteNewRunMode(newVal)
-        RunMode_Current = newVal
+        currentMode = newVal
 
     End Sub
 
@@ -170,7 +170,7 @@ Partial Public Class frmMain
                     Case RunModes.SearchSphera
                         ' A Sphera ID search is started from the text box as it stands, with an
                         ' empty second argument.
-                        SearchSpheraId(txtSpheraId.Text, "")
+                        GetMaterial(txtSpheraId.Text, "")
 
                     Case RunModes.Ready
                         tbcMain.SelectedTabPage = tbpChemicals
@@ -254,7 +254,7 @@ Partial Public Class frmMain
                         pnlNewChemArea.Visible = False
                         pnlSpl_Inst.Visible = False
 
-                        lblMessage.Text = "Tag found (" & CurrentTag.SpheraID & "), but there is no Asset/ User Data for it."
+                        lblMessage.Text = "Tag found (" & lastRead.SpheraID & "), but there is no Asset/ User Data for it."
 
 
                     Case RunModes.DisplayPanel
@@ -307,7 +307,7 @@ Partial Public Class frmMain
 
                     Case RunModes.Error_Database
                         RenleTro.Windows.Forms.BigMessageBox.Show("A serious database error occurred and the program will now close." & vbCrLf _
-                                                      & "Error: " & DatabaseErrorMsg, "Database error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
+                                                      & "Error: " & lastMsg, "Database error", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
                 End Select
 
                 System.Windows.Forms.Application.DoEvents()
@@ -324,12 +324,12 @@ Partial Public Class frmMain
     Private Sub GetEPC_Data(ByVal EPCHEX As String)
 
         ' Reset first, so a failed lookup does not leave the previous container's record in place.
-        AssetRecord = Nothing
+        mDBRow = Nothing
 
         Try
-            AssetRecord = ds_Assets.AssetMaster.FindByRFIDEPC(EPCHEX)
+            mDBRow = ds_Assets.AssetMaster.FindByRFIDEPC(EPCHEX)
 
-            If Not (AssetRecord Is Nothing) Then
+            If Not (mDBRow Is Nothing) Then
                 GetAssetRecord()
 
 
@@ -416,7 +416,7 @@ Partial Public Class frmMain
                     ' previous mode was anything other than these two searches, all controls stay
                     ' disabled.
                     Case RunModes.FoundMultipleTags
-                        If RunMode_Last = RunModes.LookForTagToWrite Then
+                        If previousMode = RunModes.LookForTagToWrite Then
                             gcChemicals.Enabled = True
                             btnCreateTag.Enabled = True
                             btnReadTag1.Enabled = True
@@ -436,7 +436,7 @@ Partial Public Class frmMain
                             btnMenu.Enabled = True
                             mnuExit.Enabled = True
 
-                        ElseIf RunMode_Last = RunModes.LookingForTags Then
+                        ElseIf previousMode = RunModes.LookingForTags Then
                             gcChemicals.Enabled = True
                             btnCreateTag.Enabled = True
                             btnReadTag1.Enabled = True
@@ -616,7 +616,7 @@ Partial Public Class frmMain
                             ' When this is called from ExecuteNewRunMode, RunMode_Current is still
                             ' the outgoing mode. A new record keeps kill, read, transfer and OK
                             ' disabled, since there is no tag yet.
-                            If RunMode_Current = RunModes.NewRecord Then
+                            If currentMode = RunModes.NewRecord Then
                                 txtSpl_Inst.Enabled = False
                                 btnSpl_InstOK.Enabled = True
 
@@ -767,14 +767,14 @@ Partial Public Class frmMain
 
             Try
 
-                If Not (String.IsNullOrEmpty(AssetRecord.RFIDEPC)) Then
+                If Not (String.IsNullOrEmpty(mDBRow.RFIDEPC)) Then
 
 
                     Dim sqf As RenroNex.Selrozo.TagStructure.LabTrk128 = Nothing
                     Try
                         ' Conversion errors are swallowed. A tag that will not convert just leaves
                         ' txtRFIDTagData with whatever text it had before.
-                        sqf = RenroNex.Selrozo.TagStructure.LabTrk128.TryConvertTagHexToLabTrk128(AssetRecord.RFIDEPC)
+                        sqf = RenroNex.Selrozo.TagStructure.LabTrk128.TryConvertTagHexToLabTrk128(mDBRow.RFIDEPC)
                     Catch convertEx As Exception
                     End Try
 
@@ -787,22 +787,22 @@ Partial Public Class frmMain
 
                 ' If reading a field throws, the copy stops there. That field and every field
                 ' after it keep their previous text.
-                txtName.Text = AssetRecord.Name
-                txtSpheraId.Text = AssetRecord.SpheraID.ToString
-                txtChemArea.Text = AssetRecord.ChemArea.ToString
-                txtMfrId.Text = AssetRecord.MFRId.ToString
-                txtMFRName.Text = AssetRecord.MFRName
-                txtApprovedUse.Text = AssetRecord.ApprovedUse
-                txtCAS.Text = AssetRecord.CASNumber
+                txtName.Text = mDBRow.Name
+                txtSpheraId.Text = mDBRow.SpheraID.ToString
+                txtChemArea.Text = mDBRow.ChemArea.ToString
+                txtMfrId.Text = mDBRow.MFRId.ToString
+                txtMFRName.Text = mDBRow.MFRName
+                txtApprovedUse.Text = mDBRow.ApprovedUse
+                txtCAS.Text = mDBRow.CASNumber
 
-                txtQuantity.Text = AssetRecord.Quantity
+                txtQuantity.Text = mDBRow.Quantity
                 ' Matches AssetRecord.UOM against tblUOM_ID, following the ValueMember set at
                 ' load.
-                cboUOM.SelectedValue = AssetRecord.UOM
-                chkSelrozoImport.Checked = AssetRecord.SelrozoImport
-                txtRFID_EPC.Text = AssetRecord.RFIDEPC
+                cboUOM.SelectedValue = mDBRow.UOM
+                chkSelrozoImport.Checked = mDBRow.SelrozoImport
+                txtRFID_EPC.Text = mDBRow.RFIDEPC
 
-                txtSpl_Inst.Text = AssetRecord.Remarks
+                txtSpl_Inst.Text = mDBRow.Remarks
 
 
             Catch ex As Exception

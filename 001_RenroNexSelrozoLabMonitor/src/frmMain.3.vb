@@ -61,7 +61,7 @@ Partial Public Class frmMain
         Try
 
             'Get Row
-            Dim thisRow As dsAssets.AssetMasterRow = armAssets
+            Dim thisRow As dsAssets.AssetMasterRow = mDBRow
 
             'Make changes
             thisRow.BeginEdit()
@@ -102,21 +102,21 @@ Partial Public Class frmMain
             thisRow = Nothing
 
             'Let's update core DB
-            If armAssets.RowState = DataRowState.Modified Then
+            If mDBRow.RowState = DataRowState.Modified Then
 
                 Dim asmrResponse As RenleTro.Selrozo.Core.CoreResponse = Nothing
                 ' Only these fields reach the core service; ApprovedUse is taken from the row, not
                 ' from the text box.
                 Dim newAssetMaster As New RenleTro.Selrozo.Core.AssetMaster
                 With newAssetMaster
-                    .RFIDEPC = armAssets.RFIDEPC
-                    .Name = armAssets.Name
-                    .ApprovedUse = armAssets.ApprovedUse
-                    .Quantity = armAssets.Quantity
-                    .UOM = armAssets.UOM
-                    .SelrozoImport = armAssets.SelrozoImport
-                    If Not armAssets.IsRemarksNull Then
-                        .Remarks = armAssets.Remarks
+                    .RFIDEPC = mDBRow.RFIDEPC
+                    .Name = mDBRow.Name
+                    .ApprovedUse = mDBRow.ApprovedUse
+                    .Quantity = mDBRow.Quantity
+                    .UOM = mDBRow.UOM
+                    .SelrozoImport = mDBRow.SelrozoImport
+                    If Not mDBRow.IsRemarksNull Then
+                        .Remarks = mDBRow.Remarks
                     End If
                 End With
 
@@ -128,7 +128,7 @@ Partial Public Class frmMain
                     If asmrResponse Is Nothing OrElse asmrResponse.IsError Then
                         rVal = False
                         BigMessageBox.Show(GetString(9284) & asmrResponse.ErrMsg, GetString(8578), MessageBoxButtons.OK, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-                        mszMessage = GetString(9284) & asmrResponse.ErrMsg
+                        lastMsg = GetString(9284) & asmrResponse.ErrMsg
                         tmrClearMsg.Enabled = True
                         SetRunMode(RunModes.Error_Database)
                     End If
@@ -136,7 +136,7 @@ Partial Public Class frmMain
                     'Error saving to db.
                     rVal = False
                     BigMessageBox.Show(GetString(9350), GetString(8578), MessageBoxButtons.OK, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-                    mszMessage = GetString(9350)
+                    lastMsg = GetString(9350)
                     tmrClearMsg.Enabled = True
                     SetRunMode(RunModes.Error_Database)
                 End If
@@ -163,16 +163,16 @@ Partial Public Class frmMain
             Try
 
                 'Set to dead null
-                If Not mRFIDcontrol Is Nothing Then
+                If Not mRFID Is Nothing Then
                     ' The old control is shut down before the reference is dropped, and the 500 ms
                     ' pause lets that shutdown finish before a new instance is created.
-                    If mRFIDcontrol.IsRunning Then mRFIDcontrol.Shutdown()
+                    If mRFID.IsRunning Then mRFID.Shutdown()
                     System.Threading.Thread.Sleep(500)
-                    mRFIDcontrol = Nothing
+                    mRFID = Nothing
                 End If
 
                 'New control
-                mRFIDcontrol = New MXeControl
+                mRFID = New MXeControl(mRFID_Port)
 
                 ' Handlers are wired before Start so the first connection and status events are
                 ' not missed.
@@ -181,16 +181,16 @@ Partial Public Class frmMain
                 ' If the new control already reports running, it is shut down instead of started,
                 ' and the attached flag is cleared only when that shutdown completes within 2000
                 ' ms.
-                If mRFIDcontrol.IsRunning Then
+                If mRFID.IsRunning Then
                     'wait and check!
-                    If mRFIDcontrol.ShutdownWithWait(2000) Then mRFIDReaderAttached = False
+                    If mRFID.ShutdownWithWait(2000) Then mRFID_Connected = False
                 Else
                     ' A serial number is applied only when one is known; otherwise the control
                     ' keeps its own setting.
-                    If mszSerialNumber <> String.Empty Then mRFIDcontrol.SerialNumber = mszSerialNumber
-                    mRFIDcontrol.TxPower = Convert.ToDouble(App.Configuration.RFIDPwr)
-                    mRFIDcontrol.Antenna = Antennas.One
-                    mRFIDcontrol.Start()
+                    If mRFID_Serial <> String.Empty Then mRFID.SerialNumber = mRFID_Serial
+                    mRFID.TxPower = Convert.ToDouble(App.Configuration.RFIDPwr)
+                    mRFID.Antenna = Antennas.One
+                    mRFID.Start()
                 End If
 
             Catch ex As Exception
@@ -208,12 +208,12 @@ Partial Public Class frmMain
 
         If CheckGate(64) Then
             Try
-                AddHandler mRFIDcontrol.ConnectionStatusChanged, AddressOf ConnectionStatusChanged
-                AddHandler mRFIDcontrol.RFIDTagsRead, AddressOf ProcessRFIDTagsRead
-                AddHandler mRFIDcontrol.StatusChange, AddressOf StatusChange
-                AddHandler mRFIDcontrol.WriteDataResponse, AddressOf WriteDataResponse
-                AddHandler mRFIDcontrol.KillTagResponse, AddressOf KillTagResponse
-                AddHandler mRFIDcontrol.RFIDProcessTimeout, AddressOf TagProcessTimeout
+                AddHandler mRFID.ConnectionStatusChanged, AddressOf ConnectionStatusChanged
+                AddHandler mRFID.RFIDTagsRead, AddressOf ProcessRFIDTagsRead
+                AddHandler mRFID.StatusChange, AddressOf StatusChange
+                AddHandler mRFID.WriteDataResponse, AddressOf RFID_EPCWriteComplete
+                AddHandler mRFID.KillTagResponse, AddressOf RFID_KillTagComplete
+                AddHandler mRFID.RFIDProcessTimeout, AddressOf RFID_exe_timeout
             Catch ex As Exception
                 AppLogger.LogMsgUncond(LogLevel.Error, GetString(6974), Me.Text, GetString(9544), ex.ToString)
             End Try
@@ -232,12 +232,12 @@ Partial Public Class frmMain
 
                 ' These must name the same handler targets as WireEvents, or the detached control
                 ' can still raise events into this form.
-                RemoveHandler mRFIDcontrol.ConnectionStatusChanged, AddressOf ConnectionStatusChanged
-                RemoveHandler mRFIDcontrol.RFIDTagsRead, AddressOf ProcessRFIDTagsRead
-                RemoveHandler mRFIDcontrol.StatusChange, AddressOf StatusChange
-                RemoveHandler mRFIDcontrol.WriteDataResponse, AddressOf WriteDataResponse
-                RemoveHandler mRFIDcontrol.KillTagResponse, AddressOf KillTagResponse
-                RemoveHandler mRFIDcontrol.RFIDProcessTimeout, AddressOf TagProcessTimeout
+                RemoveHandler mRFID.ConnectionStatusChanged, AddressOf ConnectionStatusChanged
+                RemoveHandler mRFID.RFIDTagsRead, AddressOf ProcessRFIDTagsRead
+                RemoveHandler mRFID.StatusChange, AddressOf StatusChange
+                RemoveHandler mRFID.WriteDataResponse, AddressOf RFID_EPCWriteComplete
+                RemoveHandler mRFID.KillTagResponse, AddressOf RFID_KillTagComplete
+                RemoveHandler mRFID.RFIDProcessTimeout, AddressOf RFID_exe_timeout
 
             Catch ex As Exception
                 AppLogger.LogMsgUncond(LogLevel.Error, GetString(6974), Me.Text, GetString(9586), ex.ToString)
@@ -261,17 +261,17 @@ Partial Public Class frmMain
 
                 ' This gives a graceful shutdown up to 3000 ms, then one more 2000 ms pause before
                 ' a forced Shutdown, so this can block the calling thread for about five seconds.
-                If mRFIDcontrol.IsRunning Then
+                If mRFID.IsRunning Then
                     'wait and check!
-                    mRFIDcontrol.ShutdownWithWait(3000)
+                    mRFID.ShutdownWithWait(3000)
                 End If
 
-                If mRFIDcontrol.IsRunning Then
+                If mRFID.IsRunning Then
                     System.Threading.Thread.Sleep(2000)
-                    mRFIDcontrol.Shutdown()
+                    mRFID.Shutdown()
                 End If
 
-                mRFIDcontrol = Nothing
+                mRFID = Nothing
 
             Catch ex As Exception
                 AppLogger.LogMsgUncond(LogLevel.Error, GetString(6974), Me.Text, GetString(9634), ex.ToString)
@@ -291,10 +291,10 @@ Partial Public Class frmMain
     Private ReadOnly Property RFIDConnected As Boolean
         Get
             ' Returns False rather than throwing when no reader control exists.
-            If IsNothing(mRFIDcontrol) Then
+            If IsNothing(mRFID) Then
                 Return False
             Else
-                Return mRFIDcontrol.IsConnected
+                Return mRFID.IsConnected
             End If
         End Get
     End Property
@@ -315,16 +315,18 @@ Partial Public Class frmMain
                 ElseIf connected Then
                     lblRFIDConnectStatus.Text = GetString(9666)
                     lblRFIDConnectStatus.BackColor = Color.LimeGreen
-                    mRFIDReaderAttached = True
+                    mRFID_Connected = True
                     Dim szMsg As String = GetString(9688)
                     PostStatusMessage(szMsg)
+                    ' The Core connection starts once the reader is connected, with its activation key.
+                    If mCoreCtrl Is Nothing Then StartCore(mRFID.ActivationKey)
                 Else
-                    mRFIDReaderAttached = False
+                    mRFID_Connected = False
                     lblRFIDConnectStatus.Text = GetString(9750)
                     lblRFIDConnectStatus.BackColor = Color.Red
 
                     'Test Serial Number
-                    If mszSerialNumber Is Nothing OrElse String.IsNullOrEmpty(mszSerialNumber.Trim) Then
+                    If mRFID_Serial Is Nothing OrElse String.IsNullOrEmpty(mRFID_Serial.Trim) Then
                         Call GetUSBInfo_04()
                     End If
                 End If
@@ -348,7 +350,7 @@ Partial Public Class frmMain
                     Me.BeginInvoke(New MXeControl.StatusChangeDelegate(AddressOf StatusChange), New Object() {control, newState})
                 Else
                     ' The state is recorded before any of the label updates.
-                    mCurrentCtrlState = newState   'Track current state
+                    mRFID_State = newState   'Track current state
 
                     lblRFIDState.Text = newState.ToString
 
@@ -366,10 +368,10 @@ Partial Public Class frmMain
                             lblRFIDState.BackColor = Color.Red
 
                             'Test Serial Number
-                            If mszSerialNumber Is Nothing OrElse String.IsNullOrEmpty(mszSerialNumber.Trim) Then
+                            If mRFID_Serial Is Nothing OrElse String.IsNullOrEmpty(mRFID_Serial.Trim) Then
                                 Call GetUSBInfo_04()
                                 'Reset mRFIDcontrol.SerialNumber
-                                If mRFIDcontrol.SerialNumber Is Nothing OrElse String.IsNullOrEmpty(mRFIDcontrol.SerialNumber.Trim) Then mRFIDcontrol.SerialNumber = mszSerialNumber
+                                If mRFID.SerialNumber Is Nothing OrElse String.IsNullOrEmpty(mRFID.SerialNumber.Trim) Then mRFID.SerialNumber = mRFID_Serial
                             End If
 
                             SetRunMode(RunModes.Initializing)
@@ -422,7 +424,7 @@ Partial Public Class frmMain
 
                     'did we get more than one?
                     If tags.Count > 1 Then
-                        Dim tmpRunMode = Me.rmThisMode 'Save current run mode
+                        Dim tmpRunMode = Me.currentMode 'Save current run mode
 
                         Application.DoEvents()
                         SetRunMode(RunModes.FoundMultipleTags)
@@ -442,7 +444,7 @@ Partial Public Class frmMain
                         'Depending on, which mode are we running?
                         'so here is were we can branch to different things wrt/ tags
                         'depending on what mode we are in
-                        thisRunMode = Me.rmThisMode
+                        thisRunMode = Me.currentMode
                         Select Case thisRunMode
 
 
@@ -465,17 +467,17 @@ Partial Public Class frmMain
                                     System.Threading.Thread.Sleep(3500)
                                     SetRunMode(RunModes.Ready)
                                 Else
-                                    mRFIDTag = rfidTag
-                                    Dim szRFID_ID As String = mRFIDTag.GetHexStringFull()
+                                    lastRead = rfidTag
+                                    Dim szRFID_ID As String = lastRead.GetHexStringFull()
 
                                     'Load record if exist
-                                    armAssets = Nothing
+                                    mDBRow = Nothing
                                     ' The lookup key is the EPC as re-encoded by GetHexStringFull,
                                     ' not the raw hex read, so records must be stored in that
                                     ' form; Nothing means no record.
-                                    armAssets = ds_Assets.AssetMaster.FindByRFIDEPC(szRFID_ID)
+                                    mDBRow = ds_Assets.AssetMaster.FindByRFIDEPC(szRFID_ID)
 
-                                    If armAssets IsNot Nothing Then
+                                    If mDBRow IsNot Nothing Then
                                         'Tag and record found
                                         SetRunMode(RunModes.EditRecord)
                                     Else
@@ -508,7 +510,7 @@ Partial Public Class frmMain
                                     WriteTag(True)
                                 Else
                                     BigMessageBox.Show("This tag has already been tagged.  Please use a blank tag.", "found blank tag", MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
-                                    ShowModeMessage("Tag already written.", Me.rmThisMode)
+                                    ShowModeMessage("Tag already written.", Me.currentMode)
                                 End If
 
 
@@ -527,16 +529,16 @@ Partial Public Class frmMain
                                 If Not mRFIDTagToKill Is Nothing AndAlso mRFIDTagToKill.TagType = LabTrk128.Tag_Type.Chem_Sub Then
                                     'Confirm tag, and kill it.
                                     mRFIDTagToKill_OriginalData = tags.Item(0).TagDataHexString
-                                    mRFIDTagToKill_EPC = tags.Item(0).FullEPCHexString
+                                    ls_tagEpc = tags.Item(0).FullEPCHexString
                                     If BigMessageBox.Show("Found Tag.  Press OK to KILL this tag.  The tag should have clear text printed on it to show that it is dead, once OK is pressed.", "found Tag", MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions)) = DialogResult.OK Then
                                         ' UpdateObservation runs before the kill is started, and
                                         ' its result does not affect whether the kill goes ahead.
-                                        Dim tmpRetVal As Boolean = UpdateObservation(mRFIDTagToKill_EPC)
+                                        Dim tmpRetVal As Boolean = UpdateObservation(ls_tagEpc)
                                         ' The kill starts only when a record is loaded; otherwise
                                         ' the mode stays unchanged.
-                                        If armAssets IsNot Nothing Then
+                                        If mDBRow IsNot Nothing Then
                                             SetRunMode(RunModes.KillingTag)
-                                            mRFIDcontrol.StartKillTag(2000, mRFIDTagToKill_EPC)
+                                            mRFID.StartKillTag(2000, ls_tagEpc)
                                         End If
                                     Else
                                         SetRunMode(RunModes.Ready)
@@ -550,7 +552,7 @@ Partial Public Class frmMain
                             ' Verification fails when no tag is pending, the read tag does not
                             ' convert, or it does not compare equal to the tag that was written.
                             Case RunModes.ReVerifyTag, RunModes.VerifyingTag 'running write verify
-                                If Not mRFIDTagToWrite Is Nothing Then
+                                If Not ls_writeEpc Is Nothing Then
                                     'Process response
                                     AppLogger.LogMsg(LogLevel.Debug, GetString(10312))
                                     Dim szRFID_IDwoAntenna As String = tags.Item(0).FullEPCHexString 'Relies on max 1 tag)
@@ -558,13 +560,13 @@ Partial Public Class frmMain
                                     ' This conversion is not wrapped in a Try, so an exception
                                     ' here goes to the outer Catch without setting
                                     ' VerifyTagFailed.
-                                    mRFIDVerifiedTag = LabTrk128.TryConvertTagHexToLabTrk128(szRFID_IDwoAntenna)
+                                    ls_readEpc = LabTrk128.TryConvertTagHexToLabTrk128(szRFID_IDwoAntenna)
 
-                                    If Not mRFIDVerifiedTag Is Nothing Then
+                                    If Not ls_readEpc Is Nothing Then
                                         'Confirm
-                                        Dim tmpCompare As Integer = mRFIDVerifiedTag.CompareTo(mRFIDTagToWrite)
+                                        Dim tmpCompare As Integer = ls_readEpc.CompareTo(ls_writeEpc)
                                         'Check CRC's for match.
-                                        Dim readId As String = mRFIDVerifiedTag.GetHexStringFull
+                                        Dim readId As String = ls_readEpc.GetHexStringFull
                                         AppLogger.LogMsg(LogLevel.Debug, GetString(10384), tmpCompare.ToString)
 
                                         If tmpCompare = 0 Then
@@ -581,11 +583,11 @@ Partial Public Class frmMain
                                                 .StationName = mCoreAuthResponse.Name
                                                 .ObsType = RenleTro.Selrozo.Core.Observation.ObservationType.tagprint    'observationType
                                                 .UserId = GetString(2980)
-                                                .TagFilterValue = CType(mRFIDVerifiedTag.FilterValue, Short)
-                                                .TagType = CType(mRFIDVerifiedTag.TagType, Integer)
+                                                .TagFilterValue = CType(ls_readEpc.FilterValue, Short)
+                                                .TagType = CType(ls_readEpc.TagType, Integer)
                                                 .Facility = App.Configuration.FacilityId
                                                 .ChemArea = App.Configuration.ChemAreaId
-                                                .SpheraID = CType(mRFIDVerifiedTag.SpheraID, Integer)
+                                                .SpheraID = CType(ls_readEpc.SpheraID, Integer)
                                                 .CASNumber = txtCAS.Text
                                                 .ErrorCode = 0
                                                 .FromFacility = 0
@@ -670,9 +672,9 @@ Partial Public Class frmMain
             ' True starts a normal write and False starts a rewrite; both use a 5000 ms argument
             ' and the full data of mRFIDTagToWrite.
             If blWithCRC Then
-                mRFIDcontrol.StartWriteTag(5000, mRFIDTagToWrite.GetFullData)
+                mRFID.StartWriteTag(5000, ls_writeEpc.GetFullData)
             Else
-                mRFIDcontrol.StartReWriteTag(5000, mRFIDTagToWrite.GetFullData)
+                mRFID.StartReWriteTag(5000, ls_writeEpc.GetFullData)
             End If
 
         Catch ex As Exception

@@ -20,18 +20,14 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     '' RFID 
-    Private mRFIDCtrl As MXeControl
     Dim ls_readEpc As LabTrk128
     Dim ls_writeEpc As LabTrk128
     Dim ls_tagEpc As String
-    Private mCurrentRunMode As RunModes
 
     '' Flash the RFID indicator while writing or killing a tag
 
     '' Core State Variables
     '' Local DataSet
-    Private mSelectedMaterial As SpheraChemical
-    Dim mSelectedAssetDetailRecord As dsAssets.AssetMasterRow
 
     Private Sub RFID_EPCWriteComplete(sender As MXeControl, success As Boolean, epc As EPCEncoding, msg As String)
 
@@ -53,7 +49,7 @@ Partial Public Class frmMain
                     ' The mode must change before StartTagVerify, because that method picks its
                     ' timeout from mCurrentRunMode. In VerifyingTag the read gets 3000 ms instead
                     ' of 5000 ms.
-                    SetMode(RunModes.VerifyingTag)
+                    SetRunMode(RunModes.VerifyingTag)
                     ' DoEvents lets the new mode show on screen before the read starts.
                     System.Windows.Forms.Application.DoEvents()
                     StartTagVerify()
@@ -128,27 +124,27 @@ Partial Public Class frmMain
                             .Facility = App.Configuration.FacilityId
                             .ChemArea = App.Configuration.ChemAreaId
                             .SpheraID = retEpc.SpheraID
-                            .CASNumber = mSelectedAssetDetailRecord.CASNumber
+                            .CASNumber = mDBRow.CASNumber
                             .ErrorCode = 0
                             .FromFacility = 0                                               'Facility the material is transferred from (typically unused)
                             .FromChemArea = 0                                               'Chem Area the material is transferred from (typically unused)
                             .Code1 = String.Empty
-                            If mSelectedAssetDetailRecord.IsRemarksNull Then
+                            If mDBRow.IsRemarksNull Then
                                 .Notes = String.Empty
                             Else
-                                .Notes = mSelectedAssetDetailRecord.Remarks
+                                .Notes = mDBRow.Remarks
                             End If
                             .FieldName = String.Empty                                       'when admin is changing a lookup field value (table column NAME)
                             .FieldValue = String.Empty                                      'when admin is changing a lookup field value (table column VALUE)
                             .Name = txtName.Text
-                            .SelrozoImport = mSelectedAssetDetailRecord.SelrozoImport
-                            .MfrId = mSelectedAssetDetailRecord.MFRId
-                            .MfrName = mSelectedAssetDetailRecord.MFRName
+                            .SelrozoImport = mDBRow.SelrozoImport
+                            .MfrId = mDBRow.MFRId
+                            .MfrName = mDBRow.MFRName
                             .Status = "Active"
                             .Quantity = 0
-                            .UOM = mSelectedAssetDetailRecord.UOM
+                            .UOM = mDBRow.UOM
                             .ConsumeDate = Now
-                            .ApprovedUse = mSelectedAssetDetailRecord.ApprovedUse
+                            .ApprovedUse = mDBRow.ApprovedUse
                         End With
                         AppLogger.LogMsgUncond(LogLevel.DBG, "SENDING NEW MANUAL OBSERVATION for tag " + otObservation.EPCData)
                         ' The form treats a True return as a stored observation. It goes to Ready
@@ -157,10 +153,10 @@ Partial Public Class frmMain
                         ldberr = mCoreCtrl.LogObservation(otObservation)
                         AppLogger.LogMsgUncond(LogLevel.DBG, "CLEARED DB INSERTION for tag " + otObservation.EPCData)
                         If ldberr Then
-                            SetMode(RunModes.Ready)
-                            ClearUIFields()
+                            SetRunMode(RunModes.Ready)
+                            ResetFields()
                         Else
-                            SetMode(RunModes.Error_Database)
+                            SetRunMode(RunModes.Error_Database)
                         End If
                     End If
                 Else
@@ -169,7 +165,7 @@ Partial Public Class frmMain
 
                     BigMessageBox.Show("Attempt to alter the tag failed." + vbCrLf + "Tag not disabled." + vbCrLf + vbCrLf + "Please try again.", "Tag reference Failure", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
 
-                    SetMode(RunModes.EditRecord)
+                    SetRunMode(RunModes.EditRecord)
                 End If
             End If
         Catch ex As Exception
@@ -183,7 +179,7 @@ Partial Public Class frmMain
         Try
             ' The read EPC is cleared on a write failure, so the next attempt does not reuse it.
             ls_readEpc = Nothing
-            SetMode(RunModes.WriteFailed)
+            SetRunMode(RunModes.WriteFailed)
             ' With the default msg of " ", the text reads "RFID Write Error -  .  Try again.
             ' Please."
             lblMessage.Text = "RFID Write Error - " + msg + ".  Try again.  Please."
@@ -204,28 +200,28 @@ Partial Public Class frmMain
                 Me.BeginInvoke(New MXeControl.RFIDProcessTimeoutDelegate(AddressOf RFID_exe_timeout), sender)
             Else
 
-                AppLogger.LogMsg(LogLevel.DBG, "{0}: RFID_Command_Timeout.", mCurrentRunMode.ToString)
+                AppLogger.LogMsg(LogLevel.DBG, "{0}: RFID_Command_Timeout.", currentMode.ToString)
                 ' A timeout during either verify mode ends in VerifyTagFailed rather than Ready.
-                If mCurrentRunMode = RunModes.VerifyingTag Or mCurrentRunMode = RunModes.ReVerifyTag Then
-                    SetMode(RunModes.VerifyTagFailed)
+                If currentMode = RunModes.VerifyingTag Or currentMode = RunModes.ReVerifyTag Then
+                    SetRunMode(RunModes.VerifyTagFailed)
 
-                ElseIf mCurrentRunMode = RunModes.LookForTagToWrite Then
+                ElseIf currentMode = RunModes.LookForTagToWrite Then
                     lblMessage.Text = "RFID Tag Not Found!  Please set a transportation record down, then try again."
                     ' When no tag is found while writing, the form returns to NewRecord so the
                     ' entered record can be written again.
-                    SetMode(RunModes.NewRecord)
+                    SetRunMode(RunModes.NewRecord)
 
-                ElseIf mCurrentRunMode = RunModes.LookForTagToKill Then
+                ElseIf currentMode = RunModes.LookForTagToKill Then
                     lblMessage.Text = "RFID Tag Not Found!  Please set a transportation record down, then try again."
                     ' TagNotFound is set first and then replaced by EditRecord, so the form ends
                     ' up back on the record whose tag was to be killed.
-                    SetMode(RunModes.TagNotFound)
-                    SetMode(RunModes.EditRecord)
+                    SetRunMode(RunModes.TagNotFound)
+                    SetRunMode(RunModes.EditRecord)
 
                 Else
                     ' A timeout in any other mode passes through TagNotFound and ends in Ready.
-                    SetMode(RunModes.TagNotFound)
-                    SetMode(RunModes.Ready)
+                    SetRunMode(RunModes.TagNotFound)
+                    SetRunMode(RunModes.Ready)
                 End If
 
             End If
@@ -238,12 +234,12 @@ Partial Public Class frmMain
     Private Sub StartTagVerify()
 
         Try
-            If mCurrentRunMode = RunModes.VerifyingTag Or mCurrentRunMode = RunModes.ReVerifyTag Then
+            If currentMode = RunModes.VerifyingTag Or currentMode = RunModes.ReVerifyTag Then
                 ' Verify reads use a 3000 ms timeout. Every other read uses 5000 ms.
-                mRFIDCtrl.StartReadTag(3000)
+                mRFID.StartReadTag(3000)
                 AppLogger.LogMsgUncond(LogLevel.DBG, "{0}.{1} - Started", Me.Text, "StartTagVerify")
             Else
-                mRFIDCtrl.StartReadTag(5000)
+                mRFID.StartReadTag(5000)
             End If
         Catch ex As Exception
             AppLogger.LogMsgUncond(LogLevel.WRN, "{0}.{1}:  {2}", Me.Text, "StartTagVerify", ex.ToString)
@@ -253,7 +249,7 @@ Partial Public Class frmMain
 
     Private Sub SuspendTagVerify()
         Try
-            mRFIDCtrl.StopReadTag()
+            mRFID.StopReadTag()
             ' Stopping the read also stops the flash timer and leaves the RFID indicator light
             ' green, whatever colour the last flash left it.
             tmrFlash.Enabled = False
@@ -422,20 +418,22 @@ Partial Public Class frmMain
                     End If
 
                     If ds_Assets.tblChemArea IsNot Nothing AndAlso ds_Assets.tblChemArea.Count = 0 Then
-                        GetChemAreas()
+                        GetAssociatedChemArea()
                     End If
 
                     If ds_Assets.tblFacilities IsNot Nothing AndAlso ds_Assets.tblFacilities.Count = 0 Then
                         GetFacilities()
                     End If
 
+                    GetAssets()
+
                     ' Every successful authentication clears the fields and returns the form to
                     ' Ready, including any record being edited.
-                    ClearUIFields()
-                    SetMode(RunModes.Ready)
+                    ResetFields()
+                    SetRunMode(RunModes.Ready)
                 Else
                     '' not authenticated, we cannot request a new auth token, so our session must be expired.
-                    SetMode(RunModes.Initializing)
+                    SetRunMode(RunModes.Initializing)
                 End If
 
             End If
@@ -454,7 +452,7 @@ Partial Public Class frmMain
 
             ' This is cleared first, so a failed or rejected lookup leaves no earlier material
             ' selected.
-            mSelectedMaterial = Nothing
+            mChemicalData = Nothing
 
             ' When not connected, nothing is shown and no material stays selected.
             If mCoreCtrl.IsConnected Then
@@ -480,8 +478,8 @@ Partial Public Class frmMain
                         BigMessageBox.Show("Request failed: " + lMat.ErrMsg, "Request Status", MessageBoxButtons.OK, MessageBoxIcon.None, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
                     Else
                         ' Choosing a new material drops the asset record it was paired with.
-                        mSelectedAssetDetailRecord = Nothing
-                        mSelectedMaterial = lMat
+                        mDBRow = Nothing
+                        mChemicalData = lMat
 
                         txtName.Text = lMat.Name
                         txtSpheraId.Text = lMat.SpheraID.ToString

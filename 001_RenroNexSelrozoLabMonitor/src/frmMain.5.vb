@@ -178,7 +178,7 @@ Partial Public Class frmMain
     Handles btnCreateTag.Click
 
         DisablePanels()
-        SetControlVisibility(RunModes.DisplayPanelNewChem)
+        SetRunMode(RunModes.DisplayPanelNewChem)
         txtSpheraId.Focus()
 
     End Sub
@@ -213,8 +213,8 @@ Partial Public Class frmMain
                 ' A changed endpoint re-initialises the web service, but only when an activation
                 ' key exists. Otherwise the assets are reloaded only if the facility or the area
                 ' changed.
-                If tmpCoreName <> App.Configuration.CoreEndPointName AndAlso Not String.IsNullOrEmpty(mReaderCtrl.ActivationKey.Trim) Then
-                    InitializeWebservice(mReaderCtrl.ActivationKey)
+                If tmpCoreName <> App.Configuration.CoreEndPointName AndAlso Not String.IsNullOrEmpty(mRFID.ActivationKey.Trim) Then
+                    StartCore(mRFID.ActivationKey)
                 Else
                     If (FacilityId <> App.Configuration.FacilityId) Or (ChemAreaId <> App.Configuration.ChemAreaId) Then
                         GetAssets()
@@ -298,8 +298,8 @@ Partial Public Class frmMain
 
             ' Returns to Ready only when the core is connected and the reader is idle. The asset
             ' list is reloaded in every case.
-            If mCoreConnected And mReaderCtrl.IsIdle Then
-                SetControlVisibility(RunModes.Ready)
+            If mCoreConnected And mRFID.IsIdle Then
+                SetRunMode(RunModes.Ready)
             End If
 
             tmrClearMsg.Enabled = False
@@ -330,11 +330,11 @@ Partial Public Class frmMain
             lblMessage.Text = "Please enter a valid Sphera ID"
             tmrClearMsg.Enabled = True
         Else
-            SetControlVisibility(RunModes.SearchSphera)
+            SetRunMode(RunModes.SearchSphera)
         End If
 
-        If Not mSpheraAsset Is Nothing Then ' Asset Found!
-            SetControlVisibility(RunModes.NewRecord)
+        If Not mChemicalData Is Nothing Then ' Asset Found!
+            SetRunMode(RunModes.NewRecord)
         Else
             btnCreateTag_Click(Nothing, Nothing)
         End If
@@ -343,7 +343,7 @@ Partial Public Class frmMain
 
     Private Sub btnWrite_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnWrite.Click
 
-        SetControlVisibility(RunModes.LookForTagToWrite)
+        SetRunMode(RunModes.LookForTagToWrite)
 
         Dim tagFilterValue As LabTrk128.Tag_Type = LabTrk128.Tag_Type.Item
         ' I know what the GTIN_0 prefix value is. Next create a new LabTrk128 item.
@@ -354,11 +354,11 @@ Partial Public Class frmMain
 
         ' CInt on txtSpheraId.Text throws when the text is not a whole number, and nothing here
         ' catches it. The CType to UInteger also throws if ChemAreaId is negative.
-        newTag = New LabTrk128(Nothing, tagFilterValue, App.Configuration.FacilityId, CType(App.Configuration.ChemAreaId, UInteger), 1, CInt(txtSpheraId.Text), CType(currentDateTime.Year, UShort), CType(currentDateTime.DayOfYear, UShort), CType(currentDateTime.Hour, UShort), CType(currentDateTime.Minute, UShort), CType(tenSecIndicator, UShort))
+        ls_writeEpc = New LabTrk128(Nothing, tagFilterValue, App.Configuration.FacilityId, CType(App.Configuration.ChemAreaId, UInteger), 1, CInt(txtSpheraId.Text), CType(currentDateTime.Year, UShort), CType(currentDateTime.DayOfYear, UShort), CType(currentDateTime.Hour, UShort), CType(currentDateTime.Minute, UShort), CType(tenSecIndicator, UShort))
 
-        Dim myHex As String = newTag.GetHexString
-        txtRFID_EPC.Text = newTag.GetHexString
-        txtRFIDTagData.Text = newTag.UniqueData
+        Dim myHex As String = ls_writeEpc.GetHexString
+        txtRFID_EPC.Text = ls_writeEpc.GetHexString
+        txtRFIDTagData.Text = ls_writeEpc.UniqueData
 
         ' both write and verify (read) work
         HandleReVerify()
@@ -367,7 +367,7 @@ Partial Public Class frmMain
 
     Private Sub btnReVerify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnReVerify.Click
 
-        SetControlVisibility(RunModes.ReVerifyTag)
+        SetRunMode(RunModes.ReVerifyTag)
 
         'both write and verify (read) work
         HandleReVerify()
@@ -402,7 +402,7 @@ Partial Public Class frmMain
 
     Private Sub btnSplInst_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSplInst.Click
 
-        AppLogger.LogMsg(RenleTro.Logger.LogLevel.DebugInfo, "OrigMode = {0}", _currMode.ToString)
+        AppLogger.LogMsg(RenleTro.Logger.LogLevel.DebugInfo, "OrigMode = {0}", currentMode.ToString)
 
         SetControlVisibility("btnSplInst", RunModes.Initializing)
 
@@ -419,15 +419,15 @@ Partial Public Class frmMain
 
         pnlSpl_Inst.Visible = False
         ' Restores the mode that was recorded in btnSplInst_Click when the panel was opened.
-        SetControlVisibility("btnSpl_InstOK", _currMode)
-        AppLogger.LogMsg(RenleTro.Logger.LogLevel.DebugInfo, "OrigMode = {0}", _currMode.ToString)
+        SetControlVisibility("btnSpl_InstOK", currentMode)
+        AppLogger.LogMsg(RenleTro.Logger.LogLevel.DebugInfo, "OrigMode = {0}", currentMode.ToString)
 
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
 
         ' Exit to top screen
-        SetControlVisibility(RunModes.Ready)
+        SetRunMode(RunModes.Ready)
 
     End Sub
 
@@ -438,9 +438,9 @@ Partial Public Class frmMain
         ' mSpheraAsset makes edit mode work from the grid row rather than from an earlier Sphera
         ' search.
         Dim selectedIndexes() As Integer = GridView1.GetSelectedRows
-        mSelectedAsset = DirectCast(GridView1.GetDataRow(selectedIndexes(0)), dsAssets.AssetMasterRow)
-        mSpheraAsset = Nothing
-        SetControlVisibility(RunModes.EditRecord)
+        mDBRow = DirectCast(GridView1.GetDataRow(selectedIndexes(0)), dsAssets.AssetMasterRow)
+        mChemicalData = Nothing
+        SetRunMode(RunModes.EditRecord)
 
     End Sub
 
@@ -448,7 +448,7 @@ Partial Public Class frmMain
 
         If ValidateData() Then
 
-            SetControlVisibility(RunModes.Ready)
+            SetRunMode(RunModes.Ready)
 
         End If
 
@@ -456,7 +456,7 @@ Partial Public Class frmMain
 
     Private Sub btnReadTag1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnReadTag1.Click
 
-        SetControlVisibility(RunModes.LookingForTags)
+        SetRunMode(RunModes.LookingForTags)
         HandleReVerify()
 
     End Sub
@@ -464,14 +464,14 @@ Partial Public Class frmMain
     Private Sub btnReadTag2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnReadTag2.Click
 
         DisablePanels()
-        SetControlVisibility(RunModes.LookingForTags)
+        SetRunMode(RunModes.LookingForTags)
         HandleReVerify()
 
     End Sub
 
     Private Sub btnKillTag_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnKillTag.Click
 
-        SetControlVisibility(RunModes.LookForTagToKill)
+        SetRunMode(RunModes.LookForTagToKill)
         HandleReVerify()
 
     End Sub
@@ -484,7 +484,7 @@ Partial Public Class frmMain
 
         If ok Then
 
-            AppLogger.LogMsgUncond(RenleTro.Logger.LogLevel.DebugInfo, "Removing asset id: " & mSelectedAssetId)
+            AppLogger.LogMsgUncond(RenleTro.Logger.LogLevel.DebugInfo, "Removing asset id: " & mDBRow.recordId)
 
             Dim newObservation As Observation
 
@@ -493,7 +493,7 @@ Partial Public Class frmMain
             With newObservation
 
                 .ObservationTime = Now
-                .EPCData = mSelectedAsset.RFIDEPC
+                .EPCData = mDBRow.RFIDEPC
                 .SerializedTID = ""
                 .Antenna = 1
                 .RSSI = 0
@@ -502,33 +502,33 @@ Partial Public Class frmMain
                 .UserId = ""
                 .TagFilterValue = 0
                 .TagType = 1
-                .Facility = App.Configuration.FacilityId ' Was : newTag.FacilityId
+                .Facility = App.Configuration.FacilityId ' Was : ls_writeEpc.FacilityId
                 .ChemArea = App.Configuration.ChemAreaId
-                .SpheraID = mSelectedAsset.SpheraID
-                .CASNumber = mSelectedAsset.CASNumber
+                .SpheraID = mDBRow.SpheraID
+                .CASNumber = mDBRow.CASNumber
                 .ErrorCode = 0
                 .FromFacility = 0
                 .FromChemArea = 0
                 .Code1 = String.Empty
-                If mSelectedAsset.IsRemarksNull Then
+                If mDBRow.IsRemarksNull Then
                     .Notes = String.Empty
                 Else
-                    .Notes = mSelectedAsset.Remarks
+                    .Notes = mDBRow.Remarks
                 End If
                 .FieldName = String.Empty
                 .FieldValue = String.Empty
                 .Name = txtName.Text
-                .SelrozoImport = mSelectedAsset.SelrozoImport
-                .MfrId = mSelectedAsset.MFRId
-                .MfrName = mSelectedAsset.MFRName
+                .SelrozoImport = mDBRow.SelrozoImport
+                .MfrId = mDBRow.MFRId
+                .MfrName = mDBRow.MFRName
                 ' Removal is logged as an ItemDelete with status "Consumed" and quantity 0.
                 ' GetAssets skips "Consumed" rows, so after a successful log the chemical drops
                 ' out of the list.
                 .Status = "Consumed"
                 .Quantity = 0
-                .UOM = mSelectedAsset.UOM
+                .UOM = mDBRow.UOM
                 .ConsumeDate = Now  ' for all other types default to "date/time now" .. else set to default date like this
-                .ApprovedUse = mSelectedAsset.ApprovedUse
+                .ApprovedUse = mDBRow.ApprovedUse
 
 
             End With
@@ -538,10 +538,10 @@ Partial Public Class frmMain
             AppLogger.LogMsgUncond(RenleTro.Logger.LogLevel.DebugInfo, "Asset removed : " & newObservation.EPCData)
             ' On failure the grid is not reloaded, so the row stays visible in the error mode.
             If OK2Go Then
-                SetControlVisibility(RunModes.Ready)
+                SetRunMode(RunModes.Ready)
                 GetAssets()
             Else
-                SetControlVisibility(RunModes.Error_Database)
+                SetRunMode(RunModes.Error_Database)
             End If
 
         End If
@@ -552,7 +552,7 @@ Partial Public Class frmMain
 
         Try
 
-            SetControlVisibility(RunModes.NewChemAreaShow)
+            SetRunMode(RunModes.NewChemAreaShow)
 
         Catch ex As Exception
         End Try
@@ -568,14 +568,14 @@ Partial Public Class frmMain
 
             ' Needs a selected row in GridView2. Any exception is logged and skips the return to
             ' Ready, so the area panel stays open.
-            mSelectedChemArea = DirectCast(GridView2.GetDataRow(selectedIndexes(0)), dsAssets.tblChemAreaRow)
+            PnlDBRow = DirectCast(GridView2.GetDataRow(selectedIndexes(0)), dsAssets.tblChemAreaRow)
 
-            If Not mSelectedAsset Is Nothing Then
+            If Not mDBRow Is Nothing Then
 
                 ' A stored EPC that cannot be decoded does not stop the move; the tag fields then
                 ' fall back to filter 0 and type 1.
                 Try
-                    t = LabTrk128.TryConvertTagHexToEPCEncoding(mSelectedAsset.RFIDEPC)
+                    t = LabTrk128.TryConvertTagHexToEPCEncoding(mDBRow.RFIDEPC)
                 Catch ex As Exception
                 End Try
 
@@ -584,11 +584,11 @@ Partial Public Class frmMain
                 With xObs
 
                     .ObservationTime = Now
-                    .EPCData = mSelectedAsset.RFIDEPC
-                    If mSelectedAsset.IsRFIDTIDNull Then
+                    .EPCData = mDBRow.RFIDEPC
+                    If mDBRow.IsRFIDTIDNull Then
                         .SerializedTID = String.Empty
                     Else
-                        .SerializedTID = mSelectedAsset.RFIDTID
+                        .SerializedTID = mDBRow.RFIDTID
                     End If
                     .Antenna = 0
                     .RSSI = 0
@@ -602,36 +602,36 @@ Partial Public Class frmMain
                         .TagFilterValue = 0
                         .TagType = 1  ' TagType.Item
                     End If
-                    .Facility = App.Configuration.FacilityId ' Was : newTag.FacilityId
-                    .SpheraID = mSelectedAsset.SpheraID
-                    If mSelectedAsset.IsCASNumberNull Then
+                    .Facility = App.Configuration.FacilityId ' Was : ls_writeEpc.FacilityId
+                    .SpheraID = mDBRow.SpheraID
+                    If mDBRow.IsCASNumberNull Then
                         .CASNumber = String.Empty
                     Else
-                        .CASNumber = mSelectedAsset.CASNumber
+                        .CASNumber = mDBRow.CASNumber
                     End If
                     .ErrorCode = 0
-                    .FromFacility = mSelectedAsset.Facility
+                    .FromFacility = mDBRow.Facility
                     .Code1 = String.Empty
-                    If mSelectedAsset.IsRemarksNull Then
+                    If mDBRow.IsRemarksNull Then
                         .Notes = String.Empty
                     Else
-                        .Notes = mSelectedAsset.Remarks
+                        .Notes = mDBRow.Remarks
                     End If
                     .FieldName = String.Empty
                     .FieldValue = String.Empty
                     .Name = txtName.Text
-                    .SelrozoImport = mSelectedAsset.SelrozoImport
-                    .MfrId = mSelectedAsset.MFRId
-                    .MfrName = mSelectedAsset.MFRName
-                    .Status = mSelectedAsset.Status
-                    .Quantity = mSelectedAsset.Quantity
-                    .UOM = mSelectedAsset.UOM
+                    .SelrozoImport = mDBRow.SelrozoImport
+                    .MfrId = mDBRow.MFRId
+                    .MfrName = mDBRow.MFRName
+                    .Status = mDBRow.Status
+                    .Quantity = mDBRow.Quantity
+                    .UOM = mDBRow.UOM
                     .ConsumeDate = DefaultDate  ' for all other types default to "date/time now" .. else set to default date like this
-                    .ApprovedUse = mSelectedAsset.ApprovedUse
+                    .ApprovedUse = mDBRow.ApprovedUse
                     ' From* holds the current location and ChemArea holds the target, so the
                     ' observation describes the move on its own.
-                    .FromChemArea = mSelectedAsset.ChemArea
-                    .ChemArea = mSelectedChemArea.ChemAreaId
+                    .FromChemArea = mDBRow.ChemArea
+                    .ChemArea = PnlDBRow.ChemAreaId
 
                 End With
 
@@ -643,7 +643,7 @@ Partial Public Class frmMain
                 GetAssets()
 
             End If
-            SetControlVisibility(RunModes.Ready)
+            SetRunMode(RunModes.Ready)
 
         Catch ex As Exception
             AppLogger.LogMsg(RenleTro.Logger.LogLevel.WARN, "In {0}, exception : {1}", Me.Text, ex.Message + NewLine + ex.ToString)
@@ -653,7 +653,7 @@ Partial Public Class frmMain
 
     Private Sub btnAsgnChemAreaExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnAsgnChemAreaExit.Click
 
-        SetControlVisibility(RunModes.NewChemAreaHide)
+        SetRunMode(RunModes.NewChemAreaHide)
 
     End Sub
 
@@ -678,7 +678,7 @@ Partial Public Class frmMain
 
         printTool.Dispose()
 
-        SetControlVisibility(RunModes.Ready)
+        SetRunMode(RunModes.Ready)
 
     End Sub
 
@@ -689,16 +689,16 @@ Partial Public Class frmMain
 
         ' Clear returns new-record and write modes to the new-chemical panel and edit mode to the
         ' record panel. Every other mode goes back to Ready.
-        If _currMode = RunModes.NewRecord Or _currMode = RunModes.LookForTagToWrite Then
+        If currentMode = RunModes.NewRecord Or currentMode = RunModes.LookForTagToWrite Then
 
-            SetControlVisibility(RunModes.DisplayPanelNewChem)
+            SetRunMode(RunModes.DisplayPanelNewChem)
 
-        ElseIf _currMode = RunModes.EditRecord Then
+        ElseIf currentMode = RunModes.EditRecord Then
 
-            SetControlVisibility(RunModes.DisplayPanel)
+            SetRunMode(RunModes.DisplayPanel)
 
         Else
-            AppLogger.LogMsg(RenleTro.Logger.LogLevel.DebugInfo, "Default mode.Ready - Currmode = {0}", _currMode.ToString)
+            AppLogger.LogMsg(RenleTro.Logger.LogLevel.DebugInfo, "Default mode.Ready - Currmode = {0}", currentMode.ToString)
             btnCancel_Click(Nothing, Nothing)
         End If
 
@@ -724,7 +724,7 @@ Partial Public Class frmMain
 
         printTool.Dispose()
 
-        SetControlVisibility(RunModes.Ready)
+        SetRunMode(RunModes.Ready)
 
     End Sub
 

@@ -10,7 +10,6 @@ Partial Public Class frmMain
 
 #Region "Definitions"
 
-    Private m_RunMode As RunModes
 
     Private RPT_TYPE As String
 
@@ -31,10 +30,10 @@ Partial Public Class frmMain
             dtpStartDte.Value = startDte
             dtpEndDte.Value = endDte
 
-            SetFormState(RunModes.RptActivityPnlShow)
-            SetGlobalRunMode("ActivityReport", RunModes.Initializing)
+            SetRunMode(RunModes.RptActivityPnlShow)
+            SetControlVisibility("ActivityReport", RunModes.Initializing)
         Catch ex As Exception
-            AppLogger.LogMsg(LogLevel.Debug, "Problems mnuRptActivity_Click: {0}", m_RunMode.ToString)
+            AppLogger.LogMsg(LogLevel.Debug, "Problems mnuRptActivity_Click: {0}", currentMode.ToString)
         End Try
     End Sub
 
@@ -50,16 +49,16 @@ Partial Public Class frmMain
             dtpStartDte.Value = startDte
             dtpEndDte.Value = endDte
 
-            SetFormState(RunModes.RptActivityPnlShow)
-            SetGlobalRunMode("ActivityReport", RunModes.Initializing)
+            SetRunMode(RunModes.RptActivityPnlShow)
+            SetControlVisibility("ActivityReport", RunModes.Initializing)
         Catch ex As Exception
-            AppLogger.LogMsg(LogLevel.Debug, "Problems mnuRptActivity_Click: {0}", m_RunMode.ToString)
+            AppLogger.LogMsg(LogLevel.Debug, "Problems mnuRptActivity_Click: {0}", currentMode.ToString)
         End Try
     End Sub
 
     Private Sub btnGenRpt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGenRpt.Click
         ' In demo mode the button does nothing: no data is loaded and no report is shown.
-        If (Configuration.DemoMode) Then
+        If (App.Configuration.DemoMode) Then
             Exit Sub
         End If
         Try
@@ -73,7 +72,7 @@ Partial Public Class frmMain
             endDte = New DateTime(dtpEndDte.Value.Year, dtpEndDte.Value.Month, dtpEndDte.Value.Day, 23, 59, 59)
 
             AppLogger.LogMsg(LogLevel.Debug, "Calling DataMgr-LoadActivity")
-            DataManager.LoadActivity(startDte, endDte, RPT_TYPE)
+            DataManager.GetObs_Activity(startDte, endDte, RPT_TYPE)
             Dim reportPrintTool1 As DevExpress.XtraReports.UI.ReportPrintTool = Nothing
             If RPT_TYPE = "FCLTY" Then
                 Dim activityRpt As frmRptActivityFclty = New frmRptActivityFclty
@@ -100,14 +99,14 @@ Partial Public Class frmMain
 
             ' Ready is reached only on success. If anything above throws, the error is only logged
             ' and the run mode stays as it was.
-            SetGlobalRunMode(RunModes.Ready)
+            SetRunMode(RunModes.Ready)
         Catch ex As Exception
-            AppLogger.LogMsg(LogLevel.Debug, "Problems mnuRptActivity_Click: {0}", m_RunMode.ToString)
+            AppLogger.LogMsg(LogLevel.Debug, "Problems mnuRptActivity_Click: {0}", currentMode.ToString)
         End Try
     End Sub
 
     Private Sub btnExitActvRpt_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExitActvRpt.Click
-        SetFormState(RunModes.Ready)
+        SetRunMode(RunModes.Ready)
 
     End Sub
 

@@ -217,7 +217,7 @@ Public Class frmPhysInvMain
                         drPhysInvDetlNew.TimeStamp = mPhysInvDetlItem.TimeStamp
 
                         ' Get the quantity and units from the RFIDEPC
-                        DataManager.GetQtyUOMFromEPC(mPhysInvDetlItem.RFIDEPC, mQty, mUOM)
+                        DataManager.GetQty_and_UOM(mPhysInvDetlItem.RFIDEPC, mQty, mUOM)
 
                         ' Get the qty and uom from the epc
                         drPhysInvDetlNew.Qty = mQty
