@@ -232,7 +232,7 @@ Public Class MXeControl
     Public Sub New(ByVal ComPort As String)
         Me.mComPort = ComPort
         Me.mWakeupInterval = DEFAULT_WAKEUP_INTERVAL_MS
-        Me.mAntenna = Antennas.One
+        Me.mAntenna = Antennas.Antenna1
         Me.mGen2Session = C1G2.Session.S0
         Me.mGen2Target = C1G2.Target.A
         Me.mGen2StartingQ = 1
@@ -855,11 +855,11 @@ ProcessWaitHandles:
             Dim Status As Boolean = False
             Dim RegionCode As RegionCodes = RegionCodes.NA            'This default should be set by the Shell - In the constructor
             Call Me.mMercuryComm.GetValidRegion(RegionCode)
-            Status = Me.mMercuryComm.SetCurrentTagProtocol(TagProtocols.Gen2)
+            Status = Me.mMercuryComm.SetCurrentTagProtocol(ProtocolValue.Gen2)
             If Status Then Status = Me.mMercuryComm.SetCurrentRegion(RegionCode)
-            If Status Then Status = Me.mMercuryComm.SetReaderConfiguration(ReaderConfigCode.PowerMode, CByte(1))
-            If Status Then Status = Me.mMercuryComm.SetReaderConfiguration(ReaderConfigCode.N, CByte(0))
-            If Status Then Status = Me.mMercuryComm.SetReaderConfiguration(ReaderConfigCode.M, CByte(1))
+            If Status Then Status = Me.mMercuryComm.SetReaderConfiguration(ReaderConfigCode.Transmit_Power_Save, CByte(1))
+            If Status Then Status = Me.mMercuryComm.SetReaderConfiguration(ReaderConfigCode.Unique_By_Antenna, CByte(0))
+            If Status Then Status = Me.mMercuryComm.SetReaderConfiguration(ReaderConfigCode.Unique_By_Data, CByte(1))
             If Status Then Status = Me.SetReaderConfig()
             Return Status
         End If
@@ -884,13 +884,13 @@ ProcessWaitHandles:
             If Status Then Status = Me.mMercuryComm.SetSingleTagAntennaPort(Me.mAntenna, Me.mAntenna)
 
             'Configure Gen2 "SES" session
-            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, Gen2ConfigCodes.Session, Nothing, CByte(Me.mGen2Session))
+            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, C1G2.Parameter.Gen2Session, Nothing, CByte(Me.mGen2Session))
             'Set Gen2 toggle target for A->B, then B->A
-            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, Gen2ConfigCodes.ToggleTarget, CByte(0), Nothing)
+            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, C1G2.Parameter.Gen2Target, CByte(0), Nothing)
             'Set Gen2 target NOTE!!! Inventory only works when Target = A and Session - s0 or s1 - used as target
-            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, Gen2ConfigCodes.Target, CByte(1), CByte(Me.mGen2Target))
+            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, C1G2.Parameter.Gen2Target, CByte(1), CByte(Me.mGen2Target))
             'Set initial Q value
-            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, Gen2ConfigCodes.InitialQValue, Nothing, CByte(1))
+            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, C1G2.Parameter.Gen2QValue, Nothing, CByte(1))
 
             Return Status
         End If
@@ -916,7 +916,7 @@ ProcessWaitHandles:
                     Loop Until THCode <= 0
 
                 End If
-                If Not Status AndAlso Me.mMercuryComm.LastStatusCode <> THStatusCode.Success Then
+                If Not Status AndAlso Me.mMercuryComm.LastStatusCode <> StatusCode.Success Then
                     Me.SetState(CtrlState.Faulted)
                 End If
             Catch ex As Exception
@@ -943,13 +943,13 @@ ProcessWaitHandles:
                 ' value is overwritten by the next call.
                 Status = Me.mMercuryComm.ClearTagBuffer()          'Preemptive to be safe
                 'READ TID Memory
-                Status = Me.mMercuryComm.ReadTagMultipleWithData(AntennaSelection.Single, C1G2.MemoryBank.TID_Memory, 0, Bank, Timeout_ms, dataCount)
+                Status = Me.mMercuryComm.ReadTagMultipleWithData(AntennaSelection.CONFIGURED_ANTENNA, C1G2.MemoryBank.TID, 0, Bank, Timeout_ms, dataCount)
 
                 If Status AndAlso dataCount > 0 Then
                     ' The reader hands back its buffer in chunks, so fetching continues until it
                     ' reports no tags left.
                     Do
-                        Status = Me.mMercuryComm.GetTagsInBuffer(MetaDataFlags.AllData, TempTagList)
+                        Status = Me.mMercuryComm.GetTagsInBuffer(MetaDataFlags.ALL, TempTagList)
                         For Each Tag As C1G2.RFIDTag In TempTagList
                             ' Tags whose TID fails VerifySerializedTID are dropped without notice,
                             ' so RFIDTagsRead can report fewer tags than the reader saw.
@@ -964,7 +964,7 @@ ProcessWaitHandles:
                 End If
                 ' NoTagToRead means an empty field, which is normal while polling, so it is not
                 ' treated as a fault.
-                If Not Status AndAlso Me.mMercuryComm.LastStatusCode <> THStatusCode.Success AndAlso Me.mMercuryComm.LastStatusCode <> THStatusCode.NoTagToRead Then
+                If Not Status AndAlso Me.mMercuryComm.LastStatusCode <> StatusCode.Success AndAlso Me.mMercuryComm.LastStatusCode <> StatusCode.NoTagToRead Then
                     Me.SetState(CtrlState.Faulted)
                 End If
             Catch ex As Exception
@@ -995,11 +995,11 @@ ProcessWaitHandles:
             Status = Me.mMercuryComm.ClearTagBuffer()          'Preemptive to be safe
             'READ TID Memory
 
-            Status = Me.mMercuryComm.ReadTagMultipleWithData(AntennaSelection.Single, C1G2.MemoryBank.TID_Memory, 0, Bank, Timeout_ms, dataCount)
+            Status = Me.mMercuryComm.ReadTagMultipleWithData(AntennaSelection.CONFIGURED_ANTENNA, C1G2.MemoryBank.TID, 0, Bank, Timeout_ms, dataCount)
 
             If Status AndAlso dataCount > 0 Then
                 Do
-                    Status = Me.mMercuryComm.GetTagsInBuffer(MetaDataFlags.UserData, TempTagList)
+                    Status = Me.mMercuryComm.GetTagsInBuffer(MetaDataFlags.TagData, TempTagList)
 
                     For Each Tag As C1G2.RFIDTag In TempTagList
                         If (Functions.VerifySerializedTID(Tag.TagData)) Then
@@ -1011,7 +1011,7 @@ ProcessWaitHandles:
 
                 Loop Until THCode <= 0
             End If
-            If Not Status AndAlso Me.mMercuryComm.LastStatusCode <> THStatusCode.Success AndAlso Me.mMercuryComm.LastStatusCode <> THStatusCode.NoTagToRead Then
+            If Not Status AndAlso Me.mMercuryComm.LastStatusCode <> StatusCode.Success AndAlso Me.mMercuryComm.LastStatusCode <> StatusCode.NoTagToRead Then
                 Me.SetState(CtrlState.Faulted)
             End If
         Catch ex As Exception
@@ -1081,8 +1081,8 @@ ProcessWaitHandles:
             AppLogger.LogMsg(LogLevel.Debug, "Write try " + Me.mTagWriteAttempts.ToString)
 
             'Write the new tag data to the EPC memory bank
-            Dim selectCrit As New SelectFilter(SelectContents.TID_MemoryBank_Starting_Address_And_Bit_Count, False, False, 0, 96, currTag.TagDataBytes)
-            Status = Me.mMercuryComm.C1G2WriteMemoryBank(1, C1G2.MemoryBank.EPC_Memory, 0, selectCrit, NewTagData, DEFAULT_TIMEOUT_MS)
+            Dim selectCrit As New SelectFilter(SelectContents.SelectOnTID, False, False, 0, 96, currTag.TagDataBytes)
+            Status = Me.mMercuryComm.C1G2WriteMemoryBank(1, C1G2.MemoryBank.EPC, 0, selectCrit, NewTagData, DEFAULT_TIMEOUT_MS)
 
 
             If Not Status Then
@@ -1182,7 +1182,7 @@ ProcessWaitHandles:
             ' The filter starts at bit 16, after the CRC word of the Gen2 EPC bank, and spans 144
             ' bits, which is nine 16-bit words. Both the password write and the kill are addressed
             ' through it, so they reach only the tag read above.
-            selectCrit = New SelectFilter(SelectContents.EPC_MemoryBank_Starting_Address_And_Bit_Count, False, False, 16, 144, currTag.FullEPCBytes)
+            selectCrit = New SelectFilter(SelectContents.SelectOnEPCMemory, False, False, 16, 144, currTag.FullEPCBytes)
 
             'It is necessary to write the kill password to the kill password memory before killing the tag
             If Not Me.mMercuryComm.C1G2WriteMemoryBank(0, C1G2.MemoryBank.Reserved, 0, selectCrit, KILL_PASSWORD_ARRAY, DEFAULT_TIMEOUT_MS) Then

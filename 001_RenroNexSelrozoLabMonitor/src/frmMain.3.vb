@@ -189,7 +189,7 @@ Partial Public Class frmMain
                     ' keeps its own setting.
                     If mRFID_Serial <> String.Empty Then mRFID.SerialNumber = mRFID_Serial
                     mRFID.TxPower = Convert.ToDouble(App.Configuration.RFIDPwr)
-                    mRFID.Antenna = Antennas.One
+                    mRFID.Antenna = Antennas.Antenna1
                     mRFID.Start()
                 End If
 
