@@ -371,7 +371,7 @@ Partial Public Class frmMain
                             If mRFID_Serial Is Nothing OrElse String.IsNullOrEmpty(mRFID_Serial.Trim) Then
                                 Call GetUSBInfo_04()
                                 'Reset mRFIDcontrol.SerialNumber
-                                If mRFID.SerialNumber Is Nothing OrElse String.IsNullOrEmpty(mRFID.SerialNumber.Trim) Then mRFID.SerialNumber = mRFID_Serial
+                                If mRFID_Serial <> String.Empty AndAlso (mRFID.SerialNumber Is Nothing OrElse String.IsNullOrEmpty(mRFID.SerialNumber.Trim)) Then mRFID.SerialNumber = mRFID_Serial
                             End If
 
                             SetRunMode(RunModes.Initializing)
