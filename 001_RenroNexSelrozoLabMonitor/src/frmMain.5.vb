@@ -502,7 +502,7 @@ Partial Public Class frmMain
                 .UserId = ""
                 .TagFilterValue = 0
                 .TagType = 1
-                .Facility = App.Configuration.FacilityId ' Was : ls_writeEpc.FacilityId
+                .Facility = App.Configuration.FacilityId ' Was : newTag.FacilityId
                 .ChemArea = App.Configuration.ChemAreaId
                 .SpheraID = mDBRow.SpheraID
                 .CASNumber = mDBRow.CASNumber
@@ -602,7 +602,7 @@ Partial Public Class frmMain
                         .TagFilterValue = 0
                         .TagType = 1  ' TagType.Item
                     End If
-                    .Facility = App.Configuration.FacilityId ' Was : ls_writeEpc.FacilityId
+                    .Facility = App.Configuration.FacilityId ' Was : newTag.FacilityId
                     .SpheraID = mDBRow.SpheraID
                     If mDBRow.IsCASNumberNull Then
                         .CASNumber = String.Empty
