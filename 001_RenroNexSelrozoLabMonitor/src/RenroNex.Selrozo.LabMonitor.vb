@@ -160,16 +160,6 @@ Public Class AppConfig
     ''' </summary>
     Public Property ChemAreaFile As String
 
-    ''' <summary>
-    ''' This build is the demo edition: the activity reports stay off. Read-only, so it is not
-    ''' stored in or read from the configuration file.
-    ''' </summary>
-    Public ReadOnly Property DemoMode As Boolean
-        Get
-            Return True
-        End Get
-    End Property
-
     Public Overloads Sub SetDefaults()
         InstalledResourceCode = "Ford1"
         VerboseLoggingEnabled = dfltverboselogging

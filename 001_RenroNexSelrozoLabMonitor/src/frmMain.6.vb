@@ -58,7 +58,7 @@ Partial Public Class frmMain
 
     Private Sub btnGenRpt_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnGenRpt.Click
         ' In demo mode the button does nothing: no data is loaded and no report is shown.
-        If (App.Configuration.DemoMode) Then
+        If (Configuration.DemoMode) Then
             Exit Sub
         End If
         Try
