@@ -857,9 +857,9 @@ ProcessWaitHandles:
             Call Me.mMercuryComm.GetValidRegion(RegionCode)
             Status = Me.mMercuryComm.SetCurrentTagProtocol(ProtocolValue.Gen2)
             If Status Then Status = Me.mMercuryComm.SetCurrentRegion(RegionCode)
-            If Status Then Status = Me.mMercuryComm.SetReaderConfiguration(ReaderConfigCode.Transmit_Power_Save, CByte(1))
-            If Status Then Status = Me.mMercuryComm.SetReaderConfiguration(ReaderConfigCode.Unique_By_Antenna, CByte(0))
-            If Status Then Status = Me.mMercuryComm.SetReaderConfiguration(ReaderConfigCode.Unique_By_Data, CByte(1))
+            If Status Then Status = Me.mMercuryComm.SetReaderConfiguration(ReaderConfigCode.PowerMode, CByte(1))
+            If Status Then Status = Me.mMercuryComm.SetReaderConfiguration(ReaderConfigCode.N, CByte(0))
+            If Status Then Status = Me.mMercuryComm.SetReaderConfiguration(ReaderConfigCode.M, CByte(1))
             If Status Then Status = Me.SetReaderConfig()
             Return Status
         End If
@@ -884,13 +884,13 @@ ProcessWaitHandles:
             If Status Then Status = Me.mMercuryComm.SetSingleTagAntennaPort(Me.mAntenna, Me.mAntenna)
 
             'Configure Gen2 "SES" session
-            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, C1G2.Parameter.Gen2Session, Nothing, CByte(Me.mGen2Session))
+            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, Gen2ProtocolParameter.Session, Nothing, CByte(Me.mGen2Session))
             'Set Gen2 toggle target for A->B, then B->A
-            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, C1G2.Parameter.Gen2Target, CByte(0), Nothing)
+            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, Gen2ProtocolParameter.ToggleTarget, CByte(0), Nothing)
             'Set Gen2 target NOTE!!! Inventory only works when Target = A and Session - s0 or s1 - used as target
-            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, C1G2.Parameter.Gen2Target, CByte(1), CByte(Me.mGen2Target))
+            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, Gen2ProtocolParameter.Target, CByte(1), CByte(Me.mGen2Target))
             'Set initial Q value
-            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, C1G2.Parameter.Gen2QValue, Nothing, CByte(1))
+            If Status Then Status = Me.mMercuryComm.SetProtocolConfiguration(ProtocolValue.Gen2, Gen2ProtocolParameter.InitialQValue, Nothing, CByte(1))
 
             Return Status
         End If
@@ -943,13 +943,13 @@ ProcessWaitHandles:
                 ' value is overwritten by the next call.
                 Status = Me.mMercuryComm.ClearTagBuffer()          'Preemptive to be safe
                 'READ TID Memory
-                Status = Me.mMercuryComm.ReadTagMultipleWithData(AntennaSelection.CONFIGURED_ANTENNA, C1G2.MemoryBank.TID, 0, Bank, Timeout_ms, dataCount)
+                Status = Me.mMercuryComm.ReadTagMultipleWithData(AntennaSelection.Single, C1G2.MemoryBank.TID, 0, Bank, Timeout_ms, dataCount)
 
                 If Status AndAlso dataCount > 0 Then
                     ' The reader hands back its buffer in chunks, so fetching continues until it
                     ' reports no tags left.
                     Do
-                        Status = Me.mMercuryComm.GetTagsInBuffer(MetaDataFlags.ALL, TempTagList)
+                        Status = Me.mMercuryComm.GetTagsInBuffer(MetaDataFlags.AllData, TempTagList)
                         For Each Tag As C1G2.RFIDTag In TempTagList
                             ' Tags whose TID fails VerifySerializedTID are dropped without notice,
                             ' so RFIDTagsRead can report fewer tags than the reader saw.
@@ -995,11 +995,11 @@ ProcessWaitHandles:
             Status = Me.mMercuryComm.ClearTagBuffer()          'Preemptive to be safe
             'READ TID Memory
 
-            Status = Me.mMercuryComm.ReadTagMultipleWithData(AntennaSelection.CONFIGURED_ANTENNA, C1G2.MemoryBank.TID, 0, Bank, Timeout_ms, dataCount)
+            Status = Me.mMercuryComm.ReadTagMultipleWithData(AntennaSelection.Single, C1G2.MemoryBank.TID, 0, Bank, Timeout_ms, dataCount)
 
             If Status AndAlso dataCount > 0 Then
                 Do
-                    Status = Me.mMercuryComm.GetTagsInBuffer(MetaDataFlags.TagData, TempTagList)
+                    Status = Me.mMercuryComm.GetTagsInBuffer(MetaDataFlags.UserData, TempTagList)
 
                     For Each Tag As C1G2.RFIDTag In TempTagList
                         If (Functions.VerifySerializedTID(Tag.TagData)) Then
