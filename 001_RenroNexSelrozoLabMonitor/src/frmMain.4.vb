@@ -396,7 +396,7 @@ Partial Public Class frmMain
                 If authResponse Is Nothing Then
                     ' A missing response is replaced by a LOGIN_FAILED response, so the code below
                     ' never works on Nothing.
-                    authResponse = New CoreAuthResponse(RenleTro.Selrozo.Core.ErrorCode.LOGIN_FAILED, "Authentication Failed.  Try again Later.")
+                    authResponse = New CoreAuthResponse(RenleTro.Selrozo.Core.ErrorCode.NotAuthorized, "Authentication Failed.  Try again Later.")
                 End If
 
                 '' for FR 23:  Always show the status of the Last authentication attempt.
