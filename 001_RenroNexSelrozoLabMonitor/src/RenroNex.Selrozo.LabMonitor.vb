@@ -275,6 +275,14 @@ Public Class App
 
 #End Region
 
+    ''' <summary>
+    ''' True while a form is opened by the Windows Forms designer, where the reader, the
+    ''' configuration and the logger must not be touched.
+    ''' </summary>
+    Public Shared Function InDesigner() As Boolean
+        Return System.ComponentModel.LicenseManager.UsageMode = System.ComponentModel.LicenseUsageMode.Designtime
+    End Function
+
 End Class
 
 Class ControlApp
@@ -344,7 +352,7 @@ Class ControlApp
 
     Protected Overrides Sub OnCreateMainForm()
         Application.EnableVisualStyles()
-        Me.MainForm = New frmMain
+        Me.MainForm = My.Forms.frmMain
 
     End Sub
 
