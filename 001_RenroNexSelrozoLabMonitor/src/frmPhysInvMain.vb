@@ -67,7 +67,7 @@ Public Class frmPhysInvMain
         ' This replaces the designer binding to this form's own DsAssets, so rows added here are
         ' also seen through frmMain.
         gcPhysInvMaster.DataSource = frmMain.ds_Assets
-        gcPhysInvMaster.DataMember = "DsAssets"
+        gcPhysInvMaster.DataMember = "tblPhysInvMaster"
 
         ' Authentication is read from frmMain. This form's own mCoreAuthenticated field is not
         ' read here.
