@@ -11,15 +11,17 @@ Public Module CoreStandIn
     ''' <summary>
     ''' Opens one host on net.tcp://localhost:Port/ with the endpoints CoreService
     ''' (ICoreService), CoreServiceEmbedded (ICoreServiceEmbedded) and CoreUIService
-    ''' (ICoreUIService), all NetTcpBinding without security.
+    ''' (ICoreUIService), all NetTcpBinding without security. They listen on the loopback
+    ''' address only: Mono would listen on every interface for "localhost".
     ''' </summary>
     Public Function Open(ByVal Service As CoreService, ByVal Port As Integer) As ServiceHost
         Dim binding As New NetTcpBinding(SecurityMode.None) With {.MaxReceivedMessageSize = 16 * 1024 * 1024, .CloseTimeout = TimeSpan.FromSeconds(2)}
         Dim host As New ServiceHost(Service, New Uri(String.Format("net.tcp://localhost:{0}/", Port)))
 
-        host.AddServiceEndpoint(GetType(ICoreService), binding, "CoreService")
-        host.AddServiceEndpoint(GetType(ICoreServiceEmbedded), binding, "CoreServiceEmbedded")
-        host.AddServiceEndpoint(GetType(ICoreUIService), binding, "CoreUIService")
+        Dim contracts As New Dictionary(Of Type, String) From {{GetType(ICoreService), "CoreService"}, {GetType(ICoreServiceEmbedded), "CoreServiceEmbedded"}, {GetType(ICoreUIService), "CoreUIService"}}
+        For Each ep As KeyValuePair(Of Type, String) In contracts
+            TaskResultInvoker.Apply(host.AddServiceEndpoint(ep.Key, binding, ep.Value, New Uri(String.Format("net.tcp://{0}:{1}/{2}", Net.IPAddress.Loopback, Port, ep.Value))))
+        Next
         Service.Host = host
         host.Open()
         Return host
