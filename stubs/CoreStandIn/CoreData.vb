@@ -17,7 +17,6 @@ Public Class CoreData
         Public AppID As String
         Public StationType As String
         Public Status As StationStatus
-        Public LastSeen As Date
     End Class
 
     ''' <summary>

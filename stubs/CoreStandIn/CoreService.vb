@@ -52,7 +52,6 @@ Partial Public Class CoreService
             If stn Is Nothing Then Return New CoreAuthResponse(ErrorCode.InvalidActivationKey, "Invalid Activation Key")
             Dim token As String = Guid.NewGuid.ToString("N")
             m_Data.Tokens(token) = stn
-            stn.LastSeen = Date.Now
             rsp = New CoreAuthResponse(token, stn.StationType, stn.Name, m_Data.Antennas.Where(Function(a) a.StationName = stn.Name).ToList)
             If OperationContext.Current.EndpointDispatcher.ContractName = NameOf(ICoreService) Then
                 m_Monitors(token) = OperationContext.Current.GetCallbackChannel(Of ICoreServiceEvents)()
@@ -83,7 +82,6 @@ Partial Public Class CoreService
             stn = m_Data.FindStationByToken(AuthToken)
             If stn Is Nothing Then Return New CoreResponse(ErrorCode.NotAuthorized, NOT_AUTH)
             stn.Status = Status
-            stn.LastSeen = Date.Now
         End SyncLock
 
         NotifyStation(StationEventType.StatusChanged, stn)
@@ -162,9 +160,7 @@ Partial Public Class CoreService
         Dim monitors As List(Of KeyValuePair(Of String, ICoreServiceEvents))
 
         SyncLock m_Data.SyncRoot
-            Dim stn As CoreData.Station = m_Data.FindStationByToken(AuthToken)
-            If stn Is Nothing Then Return New CoreResponse(ErrorCode.NotAuthorized, NOT_AUTH)
-            stn.LastSeen = Date.Now
+            If m_Data.FindStationByToken(AuthToken) Is Nothing Then Return New CoreResponse(ErrorCode.NotAuthorized, NOT_AUTH)
             rec = Obs.Clone
             rec.RecordId = m_Data.NextId
             m_Data.Observations.Add(rec)
