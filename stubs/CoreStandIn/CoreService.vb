@@ -175,15 +175,14 @@ Partial Public Class CoreService
     End Function
 
     ''' <summary>
-    ''' Initialize (a tag print) creates or updates the asset, Transfer (an item move) sets its
-    ''' facility and area, Consumed sets quantity 0: an item delete (sent with status Consumed)
-    ''' leaves the asset Consumed, a tag delete (sent with any other status) retires it. Any
-    ''' observation updates where and when the asset was last seen.
+    ''' A tag print creates or updates the asset, an item move sets its facility and area, an item
+    ''' delete leaves it Consumed with quantity 0 and a tag delete retires it; any observation
+    ''' updates where and when the asset was last seen.
     ''' </summary>
     Private Sub ApplyObservation(ByVal Obs As Observation)
         Dim asset As AssetMaster = m_Data.FindAsset(Obs.EPCData)
 
-        If Obs.ObsType = Observation.ObservationType.Initialize Then
+        If Obs.ObsType = Observation.ObservationType.TagPrint Then
             If asset Is Nothing Then
                 asset = New AssetMaster With {.RecordId = m_Data.NextId, .RFIDEPC = Obs.EPCData, .CreateDate = Obs.ObservationTime}
                 m_Data.Assets.Add(asset)
@@ -214,11 +213,11 @@ Partial Public Class CoreService
         If asset Is Nothing Then Return
 
         Select Case Obs.ObsType
-            Case Observation.ObservationType.Transfer
+            Case Observation.ObservationType.ItemMove
                 asset.Facility = CUInt(Obs.Facility)
                 asset.ChemArea = CUInt(Obs.ChemArea)
-            Case Observation.ObservationType.Consumed
-                asset.Status = If(Obs.Status = "Consumed", "Consumed", "Retired")
+            Case Observation.ObservationType.ItemDelete, Observation.ObservationType.TagDelete
+                asset.Status = If(Obs.ObsType = Observation.ObservationType.ItemDelete, "Consumed", "Retired")
                 asset.Quantity = 0
                 asset.ConsumedDate = Obs.ConsumeDate
         End Select

@@ -60,21 +60,21 @@ Public Class CoreClientTests
         Using svc As New StandIn
             Dim ctl As CoreClientControl = Connected(SERIAL)
 
-            Assert.True(ctl.LogObservation(NewObs(EPC, Observation.ObservationType.Initialize, 101, 11)))
+            Assert.True(ctl.LogObservation(NewObs(EPC, Observation.ObservationType.TagPrint, 101, 11)))
             Assert.True(StandIn.WaitFor(Function() svc.Asset(EPC) IsNot Nothing))
             Assert.Equal("Acetone", svc.Asset(EPC).Name)
             Assert.Equal(11UI, svc.Asset(EPC).ChemArea)
             Assert.Equal("A18-4", svc.Asset(EPC).ProductCode)
 
-            Dim move As Observation = NewObs(EPC, Observation.ObservationType.Transfer, 101, 12)
+            Dim move As Observation = NewObs(EPC, Observation.ObservationType.ItemMove, 101, 12)
             move.FromChemArea = 11
             ctl.LogObservation(move)
             Assert.True(StandIn.WaitFor(Function() svc.Asset(EPC).ChemArea = 12UI))
 
-            ctl.LogObservation(NewObs(EPC, Observation.ObservationType.Consumed, 101, 12, "Consumed"))
+            ctl.LogObservation(NewObs(EPC, Observation.ObservationType.ItemDelete, 101, 12, "Consumed"))
             Assert.True(StandIn.WaitFor(Function() svc.Asset(EPC).Status = "Consumed"))
             Assert.Equal(0, svc.Asset(EPC).Quantity)
-            ctl.LogObservation(NewObs(EPC, Observation.ObservationType.Consumed, 101, 12))
+            ctl.LogObservation(NewObs(EPC, Observation.ObservationType.TagDelete, 101, 12))
             Assert.True(StandIn.WaitFor(Function() svc.Asset(EPC).Status = "Retired"))
 
             Assert.True(StandIn.WaitFor(Function() seen.Where(Function(o) o.EPCData = EPC).Count = 4))
@@ -95,7 +95,7 @@ Public Class CoreClientTests
         Const EPC As String = "3034257BF7194E4000000A02"
         Dim ctl As CoreClientControl = StartControl(SERIAL)
         Threading.Thread.Sleep(500)
-        Assert.True(ctl.LogObservation(NewObs(EPC, Observation.ObservationType.Initialize, 101, 13)))
+        Assert.True(ctl.LogObservation(NewObs(EPC, Observation.ObservationType.TagPrint, 101, 13)))
         Assert.True(ctl.ShutdownWithWait(10000))
 
         Using svc As New StandIn
