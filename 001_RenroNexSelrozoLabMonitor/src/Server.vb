@@ -17,8 +17,10 @@ Public Class Server
 
     ''' <summary>
     ''' This depends on FullPath, so it must be declared after it.
+    ''' Enlist=False: on Mono a thread that has opened a Core client (NetTcpBinding) keeps an ambient
+    ''' transaction that never completes; enlisted, the file's writes would wait on it and lock the file.
     ''' </summary>
-    Public connectionString As String = String.Format("Data Source={0}", FullPath)
+    Public connectionString As String = String.Format("Data Source={0};Enlist=False", FullPath)
 
 #Region "Local Device Verification"
 

@@ -37,6 +37,7 @@ Public NotInheritable Class Harness
     Private Sub New()
         Environment.SetEnvironmentVariable("MEDIADEVICES_ROOT", Path.Combine(Root, "MediaDevices"))
         Directory.CreateDirectory(Path.Combine(Root, "Desktop"))
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Directory.Delete(Root, True)
         Data = New CoreData(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CoreSeed.txt"))
         CoreStandIn.CoreStandIn.Open(New CoreService(Data), PointEndpointAtFreePort())
 

@@ -28,4 +28,152 @@ Public Class PhysInvWindowTests
               End Sub)
     End Sub
 
+    Private Const EPC1 As String = "3034257BF7194E4000000A01"
+    Private Const EPC2 As String = "3034257BF7194E4000000A02"
+
+    ''' <summary>
+    ''' Two DNL assets of this area are counted; a consumed one and another area's are not.
+    ''' </summary>
+    Private Sub AddAreaAssets()
+        H.AddAsset(EPC1, 101, 11, "DNL", 5001, "Acetone")
+        H.AddAsset(EPC2, 101, 11, "DNL", 5002, "Methanol")
+        H.AddAsset("3034257BF7194E4000000A03", 101, 11, "Consumed", 5003, "Toluene")
+        H.AddAsset("3034257BF7194E4000000A04", 101, 12, "DNL", 5004, "Hydrochloric acid 37%")
+    End Sub
+
+    Private Shared Function Query(ByVal File As String, ByVal Sql As String) As List(Of String)
+        Dim rows As New List(Of String)
+        Using conn As New SQLiteConnection("Data Source=" & File & ";Enlist=False")
+            conn.Open()
+            Using cmd As New SQLiteCommand(Sql, conn), rdr As SQLiteDataReader = cmd.ExecuteReader
+                While rdr.Read
+                    rows.Add(String.Join("|", Enumerable.Range(0, rdr.FieldCount).Select(Function(i) rdr(i).ToString)))
+                End While
+            End Using
+        End Using
+        Return rows
+    End Function
+
+    <Fact>
+    Public Sub New_inventory_creates_the_count_on_the_Core_and_sends_its_file_to_the_handheld()
+        H.Reset(Docked:=True)
+        AddAreaAssets()
+        H.Run(Sub()
+                  Using w As frmPhysInvMain = H.OpenWindow
+                      Harness.Click(w, "btnNewInventory")
+                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.Equal("Inventory created!", H.Messages.Last)
+                      Dim inv As PhysInvMaster = H.Inventories.Single
+                      Assert.Equal({"OPN", "101", "11"}, {inv.PhysInvStatus, CStr(inv.Facility), CStr(inv.ChemArea)})
+                      Assert.Equal({EPC1 & "|INV", EPC2 & "|INV"}, H.Details(inv.InventoryId).Select(Function(d) d.RFIDEPC & "|" & d.Status).OrderBy(Function(x) x))
+                      Assert.Equal({inv.InventoryId}, GridRows(w).Select(Function(r) CStr(r("InventoryId"))))
+                      Assert.Equal({inv.InventoryId & "|North Research Campus|Organic Synthesis Lab"}, Query(H.HandheldFile, "SELECT * FROM tblPhysInvMaster"))
+                      Assert.Equal({EPC1 & "|5001|Acetone|INV", EPC2 & "|5002|Methanol|INV"}, Query(H.HandheldFile, "SELECT RFIDEPC, SpheraID, Name, Status FROM tblPhysInvDetail ORDER BY RFIDEPC"))
+                  End Using
+              End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' No handheld docked, or an open count for the area already: nothing is written anywhere.
+    ''' </summary>
+    <Fact>
+    Public Sub New_inventory_is_refused_without_a_handheld_or_with_an_open_count()
+        H.Reset(Docked:=False)
+        AddAreaAssets()
+        H.Run(Sub()
+                  Using w As frmPhysInvMain = H.OpenWindow
+                      Harness.Click(w, "btnNewInventory")
+                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.StartsWith("No Handhelds docked.", H.Messages.Last)
+                      Assert.Empty(H.Inventories)
+                  End Using
+              End Sub)
+        H.Reset(Docked:=True)
+        AddAreaAssets()
+        H.AddInventory("2026-01-05-09-00-00", 101, 11, "OPN")
+        H.Run(Sub()
+                  Using w As frmPhysInvMain = H.OpenWindow
+                      Harness.Click(w, "btnNewInventory")
+                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.Equal({"Inventory already present and open"}, H.Messages)
+                      Assert.Single(H.Inventories)
+                      Assert.False(File.Exists(H.HandheldFile))
+                  End Using
+              End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The handheld found one tag as it was, marked another and read a tag the count did not
+    ''' list: the Core's lines follow the handheld's, the new tag gets a line, the count is closed
+    ''' and the handheld's file is gone.
+    ''' </summary>
+    <Fact>
+    Public Sub Upload_brings_the_handhelds_count_back_and_closes_the_inventory()
+        H.Reset(Docked:=True)
+        AddAreaAssets()
+        H.Run(Sub()
+                  Using w As frmPhysInvMain = H.OpenWindow
+                      Harness.Click(w, "btnNewInventory")
+                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Dim id As String = H.Inventories.Single.InventoryId
+                      Query(H.HandheldFile, "UPDATE tblPhysInvDetail SET Status = 'FND' WHERE RFIDEPC = '" & EPC2 & "'")
+                      Query(H.HandheldFile, "INSERT INTO tblPhysInvDetail VALUES ('" & id & "', '3034257BF7194E4000000A09', 'E2801234', 5001, 'Acetone', 'NEW', '2026-12-15 10:00:00')")
+                      H.Messages.Clear()
+
+                      Harness.Click(w, "btnUploadPhysInv")
+                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.Equal({"Inventory Uploaded for: " & id & " also removed from HH"}, H.Messages)
+                      Assert.Equal("CLO", H.Inventories.Single.PhysInvStatus)
+                      Assert.Equal({EPC1 & "|INV|True", EPC2 & "|FND|True", "3034257BF7194E4000000A09|NEW|True"},
+                                   H.Details(id).Select(Function(d) d.RFIDEPC & "|" & d.Status & "|" & d.RowTransfered).OrderBy(Function(x) x))
+                      Assert.False(File.Exists(H.HandheldFile))
+                      Assert.Equal({"CLO"}, GridRows(w).Select(Function(r) CStr(r("PhysInvStatus"))))
+                  End Using
+              End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Upload_without_an_open_inventory_says_so()
+        H.Reset(Docked:=True)
+        H.AddInventory("2026-01-05-09-00-00", 101, 11, "CLO")
+        H.Run(Sub()
+                  Using w As frmPhysInvMain = H.OpenWindow
+                      Harness.Click(w, "btnUploadPhysInv")
+                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.Equal({"No open inventory for this area"}, H.Messages)
+                  End Using
+              End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' The row's edit button previews the report of that inventory; Cancel PI cancels the one
+    ''' selected, and with none to select asks for one; Cancel closes the window.
+    ''' </summary>
+    <Fact>
+    Public Sub Edit_previews_the_report_Cancel_PI_cancels_the_selected_inventory_and_Cancel_closes()
+        H.Reset(Docked:=True)
+        H.Run(Sub()
+                  Using w As frmPhysInvMain = H.OpenWindow
+                      Harness.Click(w, "btnCancelPI")
+                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.Equal({"Select only one Inventory to cancel"}, H.Messages)
+                  End Using
+              End Sub)
+        H.AddInventory("2026-01-05-09-00-00", 101, 11, "OPN")
+        H.Run(Sub()
+                  Dim w As frmPhysInvMain = H.OpenWindow
+                  GetType(frmPhysInvMain).GetMethod("btnPIEdit_ButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(w, {Nothing, Nothing})
+                  Assert.Contains("Physical Inventory Report", H.Previews)
+                  Assert.Contains("North Research Campus", H.Previews)
+                  Assert.Contains("Area 11", H.Previews)
+
+                  Harness.Click(w, "btnCancelPI")
+                  Assert.Equal(PhysInvStat.Cancelled.Code, H.Inventories.Single.PhysInvStatus)
+                  Assert.Equal({PhysInvStat.Cancelled.Code}, GridRows(w).Select(Function(r) CStr(r("PhysInvStatus"))))
+
+                  Harness.Click(w, "btnCancel")
+                  Assert.True(w.IsDisposed)
+              End Sub)
+    End Sub
+
 End Class
