@@ -125,7 +125,9 @@ Public Class MXeControl
             Return Me.mTxPower_dBm
         End Get
         Set(value As Double)
-            If value < Me.MinTxPower_dBm Then
+            ' Before the reader is connected its limits are unknown: the value is kept as given.
+            If Me.mMercuryComm Is Nothing Then
+            ElseIf value < Me.MinTxPower_dBm Then
                 value = Me.MinTxPower_dBm
             ElseIf value > Me.MaxTxPower_dBm Then
                 value = Me.MaxTxPower_dBm
