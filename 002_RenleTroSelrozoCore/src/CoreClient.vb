@@ -209,9 +209,8 @@ End Class
 
 ''' <summary>
 ''' The Sphera operations of ICoreService as they are on the wire: same contract name, actions and
-''' messages, answered synchronously. Mono's service side does not write a Task's result either,
-''' so a service hosted on Mono serves these four through this contract: it removes them from its
-''' ICoreService endpoint's contract and adds an ICoreServiceSphera endpoint at the same address.
+''' messages, answered synchronously. (Mono's service side does not write a Task's result either;
+''' the stand-in service in stubs/CoreStandIn answers them with the plain result instead.)
 ''' </summary>
 <ServiceContract(Name:="ICoreService")>
 Public Interface ICoreServiceSphera

@@ -806,9 +806,9 @@ Public Class CoreClientControl
         Try
             If IsConnected() Then
                 SyncLock m_CoreClient
-                    reply = m_CoreClient.PhysicalInv_GetByInventoryId(InventoryId, m_AuthToken)
+                    reply = m_CoreClient.PhysicalInv_GetByInventoryId(m_AuthToken, InventoryId)
                     If reply.ErrCode = ErrorCode.NotAuthorized AndAlso DoAuthenticate() Then
-                        reply = m_CoreClient.PhysicalInv_GetByInventoryId(InventoryId, m_AuthToken)
+                        reply = m_CoreClient.PhysicalInv_GetByInventoryId(m_AuthToken, InventoryId)
                     End If
                 End SyncLock
             Else
