@@ -209,7 +209,8 @@ End Class
 
 ''' <summary>
 ''' The Sphera operations of ICoreService as they are on the wire: same contract name, actions and
-''' messages, answered synchronously.
+''' messages, answered synchronously. (Mono's service side does not write a Task's result either;
+''' the stand-in service in stubs/CoreStandIn answers them with the plain result instead.)
 ''' </summary>
 <ServiceContract(Name:="ICoreService")>
 Public Interface ICoreServiceSphera

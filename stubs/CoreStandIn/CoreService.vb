@@ -52,7 +52,6 @@ Partial Public Class CoreService
             If stn Is Nothing Then Return New CoreAuthResponse(ErrorCode.InvalidActivationKey, "Invalid Activation Key")
             Dim token As String = Guid.NewGuid.ToString("N")
             m_Data.Tokens(token) = stn
-            stn.LastSeen = Date.Now
             rsp = New CoreAuthResponse(token, stn.StationType, stn.Name, m_Data.Antennas.Where(Function(a) a.StationName = stn.Name).ToList)
             If OperationContext.Current.EndpointDispatcher.ContractName = NameOf(ICoreService) Then
                 m_Monitors(token) = OperationContext.Current.GetCallbackChannel(Of ICoreServiceEvents)()
@@ -83,7 +82,6 @@ Partial Public Class CoreService
             stn = m_Data.FindStationByToken(AuthToken)
             If stn Is Nothing Then Return New CoreResponse(ErrorCode.NotAuthorized, NOT_AUTH)
             stn.Status = Status
-            stn.LastSeen = Date.Now
         End SyncLock
 
         NotifyStation(StationEventType.StatusChanged, stn)
@@ -162,9 +160,7 @@ Partial Public Class CoreService
         Dim monitors As List(Of KeyValuePair(Of String, ICoreServiceEvents))
 
         SyncLock m_Data.SyncRoot
-            Dim stn As CoreData.Station = m_Data.FindStationByToken(AuthToken)
-            If stn Is Nothing Then Return New CoreResponse(ErrorCode.NotAuthorized, NOT_AUTH)
-            stn.LastSeen = Date.Now
+            If m_Data.FindStationByToken(AuthToken) Is Nothing Then Return New CoreResponse(ErrorCode.NotAuthorized, NOT_AUTH)
             rec = Obs.Clone
             rec.RecordId = m_Data.NextId
             m_Data.Observations.Add(rec)
@@ -179,15 +175,14 @@ Partial Public Class CoreService
     End Function
 
     ''' <summary>
-    ''' Initialize (a tag print) creates or updates the asset, Transfer (an item move) sets its
-    ''' facility and area, Consumed sets quantity 0: an item delete (sent with status Consumed)
-    ''' leaves the asset Consumed, a tag delete (sent with any other status) retires it. Any
-    ''' observation updates where and when the asset was last seen.
+    ''' A tag print creates or updates the asset, an item move sets its facility and area, an item
+    ''' delete leaves it Consumed with quantity 0 and a tag delete retires it; any observation
+    ''' updates where and when the asset was last seen.
     ''' </summary>
     Private Sub ApplyObservation(ByVal Obs As Observation)
         Dim asset As AssetMaster = m_Data.FindAsset(Obs.EPCData)
 
-        If Obs.ObsType = Observation.ObservationType.Initialize Then
+        If Obs.ObsType = Observation.ObservationType.TagPrint Then
             If asset Is Nothing Then
                 asset = New AssetMaster With {.RecordId = m_Data.NextId, .RFIDEPC = Obs.EPCData, .CreateDate = Obs.ObservationTime}
                 m_Data.Assets.Add(asset)
@@ -218,11 +213,11 @@ Partial Public Class CoreService
         If asset Is Nothing Then Return
 
         Select Case Obs.ObsType
-            Case Observation.ObservationType.Transfer
+            Case Observation.ObservationType.ItemMove
                 asset.Facility = CUInt(Obs.Facility)
                 asset.ChemArea = CUInt(Obs.ChemArea)
-            Case Observation.ObservationType.Consumed
-                asset.Status = If(Obs.Status = "Consumed", "Consumed", "Retired")
+            Case Observation.ObservationType.ItemDelete, Observation.ObservationType.TagDelete
+                asset.Status = If(Obs.ObsType = Observation.ObservationType.ItemDelete, "Consumed", "Retired")
                 asset.Quantity = 0
                 asset.ConsumedDate = Obs.ConsumeDate
         End Select
