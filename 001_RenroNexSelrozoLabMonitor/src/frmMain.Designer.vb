@@ -379,7 +379,7 @@ Partial Class frmMain
         '
         Me.btnMainRefresh.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.btnMainRefresh.Font = New System.Drawing.Font("Microsoft Sans Serif", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.btnMainRefresh.Location = New System.Drawing.Point(1336, 443)
+        Me.btnMainRefresh.Location = New System.Drawing.Point(1105, 443)
         Me.btnMainRefresh.Name = "btnMainRefresh"
         Me.btnMainRefresh.Size = New System.Drawing.Size(131, 65)
         Me.btnMainRefresh.TabIndex = 97

@@ -209,6 +209,7 @@ Partial Public Class CoreService
                 .Requestor = Obs.UserId
                 .Remarks = Obs.Notes
             End With
+            EmptyUnsetText(asset)
         End If
         If asset Is Nothing Then Return
 
@@ -276,7 +277,7 @@ Partial Public Class CoreService
                 AssetMstr.RecordId = m_Data.NextId
                 If AssetMstr.CreateDate = Date.MinValue Then AssetMstr.CreateDate = Date.Now
                 AssetMstr.TimeStamp = Date.Now
-                m_Data.Assets.Add(AssetMstr)
+                m_Data.Assets.Add(EmptyUnsetText(AssetMstr))
                 Return New CoreResponse
             End If
             For Each fld As Reflection.FieldInfo In GetType(AssetMaster).GetFields
@@ -289,6 +290,17 @@ Partial Public Class CoreService
             asset.TimeStamp = Date.Now
         End SyncLock
         Return New CoreResponse
+    End Function
+
+    ''' <summary>
+    ''' Text left unset is stored empty, as in the Core's database, whose text columns (vendor,
+    ''' requestor, ...) the Lab Monitor's dataset reads as not null.
+    ''' </summary>
+    Private Shared Function EmptyUnsetText(ByVal Asset As AssetMaster) As AssetMaster
+        For Each fld As Reflection.FieldInfo In GetType(AssetMaster).GetFields
+            If fld.FieldType Is GetType(String) AndAlso fld.GetValue(Asset) Is Nothing Then fld.SetValue(Asset, String.Empty)
+        Next
+        Return Asset
     End Function
 
     Public Function AssetMstr_Delete(AuthToken As String, AssetMstr As AssetMaster) As CoreResponse Implements ICoreService.AssetMstr_Delete, ICoreServiceEmbedded.AssetMstr_Delete
