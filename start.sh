@@ -8,7 +8,7 @@ root=$(cd "$(dirname "$0")" && pwd)
 core_port=${CORE_PORT:-8731}; reader_port=${READER_PORT:-4000}
 exe=$root/001_RenroNexSelrozoLabMonitor/src/bin/Debug/net48/RenroNex.Selrozo.LabMonitor.exe
 if [ ! -f "$exe" ] || [ -n "$(find "$root"/00* "$root"/stubs -name bin -prune -o -name obj -prune -o -name out -prune -o -type f -newer "$exe" -print -quit)" ]; then
-  dotnet build "$root/LabMonitor.slnx" -nologo -v q >&2
+  dotnet build "$root/LabMonitor.slnx" -nologo -v q >&2; touch "$exe"
 fi
 # The Core endpoint named in Configuration.xml (netTcp_CoreMain) points at the stand-in's port.
 sed -i "s#net.tcp://localhost:[0-9]*/CoreService\"#net.tcp://localhost:$core_port/CoreService\"#" "$exe.config"
