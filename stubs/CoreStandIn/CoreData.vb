@@ -3,8 +3,10 @@ Imports System.IO
 
 ''' <summary>
 ''' The Core service's tables. The seed file fills stations, facilities, chemical areas, Sphera
-''' chemicals, users and table master entries; assets, observations, physical inventories and
-''' antennas start empty and hold what clients send. Callers lock SyncRoot around every use.
+''' chemicals, users, table master entries and any assets it lists (an [Assets] section:
+''' FacilityId|ChemAreaId|RFIDEPC|RFIDTID|SpheraId|Name|CASNumber|Status, e.g. DNL for a tag on the
+''' handheld); observations, physical inventories and antennas start empty and hold what clients
+''' send. Callers lock SyncRoot around every use.
 ''' </summary>
 Public Class CoreData
 
@@ -84,6 +86,9 @@ Public Class CoreData
                     Users.Add(New SpheraUser With {.RecordId = NextId(), .UserId = CLng(f(0)), .NameFirst = f(1), .NameLast = f(2), .UserName = f(3), .EmailAddress = f(4)})
                 Case "TableMaster"
                     TableMasters.Add(New TableMaster With {.RecordId = CInt(NextId()), .TableName = f(0), .TableEntry = f(1), .Description = f(2), .Status = f(3), .TimeStamp = Date.Now})
+                Case "Assets"
+                    Assets.Add(CoreService.EmptyUnsetText(New AssetMaster With {.RecordId = NextId(), .Facility = CUInt(f(0)), .ChemArea = CUInt(f(1)), .RFIDEPC = f(2), .RFIDTID = f(3),
+                               .SpheraID = CInt(f(4)), .Name = f(5), .CASNumber = f(6), .Status = f(7), .CreateDate = Date.Now, .TimeStamp = Date.Now}))
             End Select
         Next
     End Sub

@@ -296,7 +296,7 @@ Partial Public Class CoreService
     ''' Text left unset is stored empty, as in the Core's database, whose text columns (vendor,
     ''' requestor, ...) the Lab Monitor's dataset reads as not null.
     ''' </summary>
-    Private Shared Function EmptyUnsetText(ByVal Asset As AssetMaster) As AssetMaster
+    Friend Shared Function EmptyUnsetText(ByVal Asset As AssetMaster) As AssetMaster
         For Each fld As Reflection.FieldInfo In GetType(AssetMaster).GetFields
             If fld.FieldType Is GetType(String) AndAlso fld.GetValue(Asset) Is Nothing Then fld.SetValue(Asset, String.Empty)
         Next
