@@ -354,7 +354,7 @@ Partial Public Class frmMain
 
         ' CInt on txtSpheraId.Text throws when the text is not a whole number, and nothing here
         ' catches it. The CType to UInteger also throws if ChemAreaId is negative.
-        ls_writeEpc = New LabTrk128(Nothing, tagFilterValue, App.Configuration.FacilityId, CType(App.Configuration.ChemAreaId, UInteger), 1, CInt(txtSpheraId.Text), CType(currentDateTime.Year, UShort), CType(currentDateTime.DayOfYear, UShort), CType(currentDateTime.Hour, UShort), CType(currentDateTime.Minute, UShort), CType(tenSecIndicator, UShort))
+        ls_writeEpc = New LabTrk128(Nothing, tagFilterValue, App.Configuration.FacilityId, CType(App.Configuration.ChemAreaId, UInteger), 1, CType(currentDateTime.Year, UShort), CType(currentDateTime.DayOfYear, UShort), CType(currentDateTime.Hour, UShort), CType(currentDateTime.Minute, UShort), CType(tenSecIndicator, UShort), CInt(txtSpheraId.Text))
 
         Dim myHex As String = ls_writeEpc.GetHexString
         txtRFID_EPC.Text = ls_writeEpc.GetHexString
