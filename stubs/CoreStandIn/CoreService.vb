@@ -184,7 +184,7 @@ Partial Public Class CoreService
 
         If Obs.ObsType = Observation.ObservationType.TagPrint Then
             If asset Is Nothing Then
-                asset = New AssetMaster With {.RecordId = m_Data.NextId, .RFIDEPC = Obs.EPCData, .CreateDate = Obs.ObservationTime}
+                asset = New AssetMaster With {.RecordId = m_Data.NextId, .RFIDEPC = Obs.EPCData, .CreateDate = Obs.ObservationTime, .Vendor = String.Empty, .VendorPart = String.Empty}
                 m_Data.Assets.Add(asset)
             End If
             Dim chem As SpheraChemical = m_Data.FindChemical(Obs.Facility, Obs.SpheraID)
