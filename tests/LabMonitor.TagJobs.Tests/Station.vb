@@ -88,6 +88,28 @@ Public NotInheritable Class Station
         Return GetType(frmMain).GetMethod(Name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Form, Args)
     End Function
 
+    ''' <summary>
+    ''' Sets the window's run mode as its own code does.
+    ''' </summary>
+    Public Sub SetMode(ByVal Name As String)
+        Dim t As Type = GetType(frmMain).GetNestedType("RunModes", BindingFlags.NonPublic)
+        Invoke("SetRunMode", [Enum].Parse(t, Name))
+    End Sub
+
+    ''' <summary>
+    ''' Hands the window a read of these tags as the reader control raises it.
+    ''' </summary>
+    Public Sub TagsRead(ParamArray Tags() As RenleTro.RFID.EPCglobal.TDS.EPCEncoding)
+        Invoke("ProcessRFIDTagsRead", Field("mRFID"), Tags.Select(Function(t) New RenleTro.RFID.ThingMagic.C1G2.RFIDTag With {.EPCData = t, .RSSI = -50, .TagData = {&HE280US, &H1130US}}).ToList)
+    End Sub
+
+    ''' <summary>
+    ''' The names of the given controls that are enabled.
+    ''' </summary>
+    Public Function Enabled(ParamArray Names() As String) As String()
+        Return Names.Where(Function(n) CType(Field(n), Control).Enabled).ToArray
+    End Function
+
     Public ReadOnly Property Mode As String
         Get
             Return Field("currentMode").ToString

@@ -117,6 +117,7 @@ Public Class TagJobsTests
             Dim obs As Observation = s.Observations.Single
             Assert.Equal(Observation.ObservationType.TagDelete, obs.ObsType)
             Assert.Equal(known.GetHexStringFull, obs.EPCData)
+            Assert.Equal({5001, 0, Station.Area}, {obs.SpheraID, obs.Quantity, obs.ChemArea})
             Assert.Equal("Ready", s.Mode)
             Assert.StartsWith("#", s.TagLines.Single)
         End Using
@@ -142,6 +143,8 @@ Public Class TagJobsTests
             Dim obs As Observation = s.Observations.Single
             Assert.Equal(Observation.ObservationType.ItemDelete, obs.ObsType)
             Assert.Equal("Consumed", obs.Status)
+            Assert.Equal({5001, 0, Station.Area}, {obs.SpheraID, obs.Quantity, obs.ChemArea})
+            Assert.Equal(known.GetHexStringFull, obs.EPCData)
             s.Click("btnMainRefresh")
             Assert.DoesNotContain(known.GetHexStringFull, s.ListedEPCs)
         End Using
@@ -166,8 +169,122 @@ Public Class TagJobsTests
             Assert.Equal(Observation.ObservationType.ItemMove, obs.ObsType)
             Assert.Equal(11, obs.FromChemArea)
             Assert.Equal(12, obs.ChemArea)
+            Assert.Equal({Station.Facility, Station.Facility, 2}, {obs.FromFacility, obs.Facility, obs.Quantity})
             s.Click("btnMainRefresh")
             Assert.DoesNotContain(known.GetHexStringFull, s.ListedEPCs)
+        End Using
+    End Sub
+
+End Class
+
+''' <summary>
+''' The rules the tag jobs rest on: the write's blank-tag check, the verify's decode and compare,
+''' the control states of the run modes and the special-instructions panel.
+''' </summary>
+Public Class TagJobRulesTests
+
+    Private Shared ReadOnly Buttons() As String = {"btnCreateTag", "btnReadTag1", "btnMainRefresh", "btnWrite", "btnKillTag", "btnReadTag2",
+                                                   "btnTransferChem", "btnPnlOK", "btnSplInst", "btnClear", "btnCancel", "btnReVerify", "txtQuantity", "txtSpl_Inst", "btnSpl_InstOK"}
+
+    <Fact>
+    Public Sub Write_RefusesATagThatAlreadyHoldsALabTrk128()
+        Dim line As String = Station.TagLine(Station.NewTag(5001), "E28011302001000012340021")
+        Using s As New Station(line)
+            s.Click("btnCreateTag")
+            s.Ctl(Of TextBox)("txtSpheraId").Text = "5003"
+            s.Click("btnSearchSphera")
+            s.Click("btnWrite")
+            Assert.True(Station.WaitFor(Function() s.Message = "Tag already written."))
+            Assert.Contains(s.Dialogs, Function(d) d.Contains("already been tagged"))
+            Assert.Equal(line, s.TagLines.Single)
+            Assert.Empty(s.Observations)
+        End Using
+    End Sub
+
+    ''' <summary>
+    ''' The verify reads the tag back: only a LabTrk128 equal to the one written logs the print.
+    ''' </summary>
+    <Fact>
+    Public Sub Verify_LogsThePrintOnlyForTheTagThatWasWritten()
+        Using s As New Station()
+            s.Click("btnCreateTag")
+            s.Ctl(Of TextBox)("txtSpheraId").Text = "5001"
+            s.Click("btnSearchSphera")
+            Dim written As LabTrk128 = Station.NewTag(5001, 20)
+            Dim other As LabTrk128 = Station.NewTag(5001, 21)
+            GetType(frmMain).GetField("ls_writeEpc", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(s.Form, written)
+            Dim notLabTrk As RenleTro.RFID.EPCglobal.TDS.EPCEncoding = Nothing
+            Assert.True(RenleTro.RFID.EPCglobal.TDS.EPCEncodingFactory.TryParseHex("3000300833B2DDD9014000000001", notLabTrk))
+
+            s.SetMode("VerifyingTag")
+            s.TagsRead(other)
+            Assert.Equal("VerifyTagFailed", s.Mode)
+            Assert.Equal({"btnKillTag", "btnCancel", "btnReVerify"}, s.Enabled(Buttons))
+            ' A read-back that is no LabTrk128 fails in the conversion (not wrapped, as its comment says).
+            s.SetMode("VerifyingTag")
+            s.TagsRead(notLabTrk)
+            Assert.NotEqual("Ready", s.Mode)
+            Threading.Thread.Sleep(500)
+            Assert.Empty(s.Observations)
+
+            s.SetMode("VerifyingTag")
+            s.TagsRead(written)
+            Assert.Equal("Ready", s.Mode)
+            Assert.True(Station.WaitFor(Function() s.Observations.Any))
+            Dim obs As Observation = s.Observations.Single
+            Assert.Equal(Observation.ObservationType.TagPrint, obs.ObsType)
+            Assert.Equal(written.GetHexStringFull, obs.EPCData)
+            Assert.Equal({Station.Facility, Station.Area, 5001, 301, 1}, {obs.Facility, obs.ChemArea, obs.SpheraID, obs.MfrId, obs.Quantity})
+            Assert.Equal({"Acetone", "67-64-1", "Fisher Scientific", "ML"}, {obs.Name, obs.CASNumber, obs.MfrName, obs.UOM})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub RunModes_EnableOnlyTheControlsOfTheirStep()
+        Using s As New Station()
+            Assert.Equal({"btnCreateTag", "btnReadTag1", "btnMainRefresh"}, s.Enabled(Buttons))
+            s.SetMode("EditRecord")
+            Assert.Equal({"btnKillTag", "btnReadTag2", "btnTransferChem", "btnPnlOK", "btnSplInst", "btnClear", "btnCancel", "txtQuantity"}, s.Enabled(Buttons))
+            s.SetMode("NewRecord")
+            Assert.Equal({"btnWrite", "btnSplInst", "btnClear", "btnCancel", "txtQuantity"}, s.Enabled(Buttons))
+            For Each op As String In {"LookForTagToWrite", "WritingTag", "VerifyingTag", "LookForTagToKill", "KillingTag"}
+                s.SetMode(op)
+                Assert.Empty(s.Enabled(Buttons))
+            Next
+            ' Several tags found puts back the controls of the search that was interrupted.
+            s.SetMode("LookForTagToWrite")
+            s.SetMode("FoundMultipleTags")
+            Assert.Equal({"btnCreateTag", "btnReadTag1", "btnMainRefresh", "btnWrite", "btnSplInst", "btnClear", "btnCancel", "txtQuantity"}, s.Enabled(Buttons))
+            s.SetMode("LookingForTags")
+            s.SetMode("FoundMultipleTags")
+            Assert.Contains("btnKillTag", s.Enabled(Buttons))
+            Assert.DoesNotContain("btnWrite", s.Enabled(Buttons))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SpecialInstructions_KeepTheirTextOnOKAndClearAndCancelReturnToTheirModes()
+        Dim known As LabTrk128 = Station.NewTag(5001)
+        Using s As New Station(Station.TagLine(known, "E28011302001000012340031"))
+            s.AddAsset(known, 5001)
+            s.Click("btnMainRefresh")
+            s.Click("btnReadTag1")
+            Assert.True(Station.WaitFor(Function() s.Mode = "EditRecord"))
+
+            s.Click("btnSplInst")
+            Assert.True(s.Ctl(Of Panel)("pnlSpl_Inst").Visible)
+            Assert.Equal({"txtSpl_Inst", "btnSpl_InstOK"}, s.Enabled(Buttons))
+            s.Ctl(Of TextBox)("txtSpl_Inst").Text = "Flammable: store in cabinet 3"
+            s.Click("btnSpl_InstOK")
+            Assert.False(s.Ctl(Of Panel)("pnlSpl_Inst").Visible)
+            Assert.Equal("EditRecord", s.Mode)
+            Assert.Equal("Flammable: store in cabinet 3", s.Ctl(Of TextBox)("txtSpl_Inst").Text)
+            Assert.Contains("btnPnlOK", s.Enabled(Buttons))
+
+            s.Click("btnClear")
+            Assert.Equal("DisplayPanel", s.Mode)
+            s.Click("btnCancel")
+            Assert.Equal("Ready", s.Mode)
         End Using
     End Sub
 
