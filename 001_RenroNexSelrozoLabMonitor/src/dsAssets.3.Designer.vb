@@ -13,7 +13,7 @@ Partial Public Class dsAssets
             Me.Columns.Add(Me.columnRFIDEPC)
             Me.columnRFIDTID = New Global.System.Data.DataColumn(Global.EncodedStrings.StringTable.GetString(16450), GetType(Global.System.String), Nothing, Global.System.Data.MappingType.Element)
             Me.Columns.Add(Me.columnRFIDTID)
-            Me.columnTagFilterValue = New Global.System.Data.DataColumn(Global.EncodedStrings.StringTable.GetString(16492), GetType(Global.System.Byte()), Nothing, Global.System.Data.MappingType.Element)
+            Me.columnTagFilterValue = New Global.System.Data.DataColumn(Global.EncodedStrings.StringTable.GetString(16492), GetType(Global.System.Byte), Nothing, Global.System.Data.MappingType.Element)
             Me.Columns.Add(Me.columnTagFilterValue)
             Me.columnTagType = New Global.System.Data.DataColumn(Global.EncodedStrings.StringTable.GetString(16562), GetType(Global.System.String), Nothing, Global.System.Data.MappingType.Element)
             Me.Columns.Add(Me.columnTagType)

@@ -78,13 +78,13 @@ Partial Public Class frmMain
                 Dim activityRpt As frmRptActivityFclty = New frmRptActivityFclty
                 CType(activityRpt.rlblCurDte, DevExpress.XtraReports.UI.XRFieldEmbeddableControl).Text = Date.Now
                 activityRpt.DataSource = ds_Assets
-                activityRpt.DataMember = "ds_Assets"
+                activityRpt.DataMember = "tblRptActivity"
                 reportPrintTool1 = New DevExpress.XtraReports.UI.ReportPrintTool(activityRpt, False)
             Else
                 Dim activityRpt As frmRptActivity = New frmRptActivity
                 CType(activityRpt.rlblCurDte, DevExpress.XtraReports.UI.XRFieldEmbeddableControl).Text = Date.Now
                 activityRpt.DataSource = ds_Assets
-                activityRpt.DataMember = "ds_Assets"
+                activityRpt.DataMember = "tblRptActivity"
                 reportPrintTool1 = New DevExpress.XtraReports.UI.ReportPrintTool(activityRpt, False)
             End If
 

@@ -66,7 +66,7 @@ Partial Class frmRptActivity
         '
         'XrLabel17
         '
-        Me.XrLabel17.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel17.Text = Controls(""XrLabel12"").Controls(""xrlblStatus"").Text")})
+        Me.XrLabel17.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[Notes]")})
         Me.XrLabel17.LocationFloat = New DevExpress.Utils.PointFloat(753.5417!, 0.0!)
         Me.XrLabel17.Multiline = True
         Me.XrLabel17.Name = "XrLabel17"
@@ -76,7 +76,7 @@ Partial Class frmRptActivity
         '
         'XrLabel16
         '
-        Me.XrLabel16.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel16.Text = Controls(""XrLabel11"").Controls(""xrlblTestId"").Text")})
+        Me.XrLabel16.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[RFIDEPC]")})
         Me.XrLabel16.LocationFloat = New DevExpress.Utils.PointFloat(213.5418!, 46.87503!)
         Me.XrLabel16.Multiline = True
         Me.XrLabel16.Name = "XrLabel16"
@@ -86,7 +86,7 @@ Partial Class frmRptActivity
         '
         'XrLabel15
         '
-        Me.XrLabel15.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel15.Text = Controls(""XrLabel11"").Controls(""xrlblOvenName"").Text")})
+        Me.XrLabel15.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[StationName]")})
         Me.XrLabel15.LocationFloat = New DevExpress.Utils.PointFloat(90.41666!, 46.87503!)
         Me.XrLabel15.Multiline = True
         Me.XrLabel15.Name = "XrLabel15"
@@ -98,7 +98,7 @@ Partial Class frmRptActivity
         '
         'XrLabel14
         '
-        Me.XrLabel14.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel14.Text = Controls(""XrLabel11"").Controls(""xrlblBatchId"").Text")})
+        Me.XrLabel14.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[SpheraId]")})
         Me.XrLabel14.LocationFloat = New DevExpress.Utils.PointFloat(208.125!, 0.0!)
         Me.XrLabel14.Multiline = True
         Me.XrLabel14.Name = "XrLabel14"
@@ -108,7 +108,7 @@ Partial Class frmRptActivity
         '
         'XrLabel13
         '
-        Me.XrLabel13.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel13.Text = Controls(""XrLabel11"").Controls(""xrlblCalibrationId"").Text")})
+        Me.XrLabel13.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[SpheraName]")})
         Me.XrLabel13.LocationFloat = New DevExpress.Utils.PointFloat(387.2917!, 0.0!)
         Me.XrLabel13.Multiline = True
         Me.XrLabel13.Name = "XrLabel13"
@@ -118,8 +118,7 @@ Partial Class frmRptActivity
         '
         'XrLabel12
         '
-        Me.XrLabel12.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel12.Text = Controls(""XrLabel11"").Controls(""xrlblAnswerSheetId"").Tex" &
-            "t")})
+        Me.XrLabel12.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[CasNumber]")})
         Me.XrLabel12.LocationFloat = New DevExpress.Utils.PointFloat(303.9583!, 0.0!)
         Me.XrLabel12.Multiline = True
         Me.XrLabel12.Name = "XrLabel12"
@@ -129,7 +128,7 @@ Partial Class frmRptActivity
         '
         'XrLabel11
         '
-        Me.XrLabel11.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel11.Text = Controls(""XrLabel11"").Controls(""xrlblPcId"").Text")})
+        Me.XrLabel11.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[ObsType]")})
         Me.XrLabel11.LocationFloat = New DevExpress.Utils.PointFloat(113.75!, 0.0!)
         Me.XrLabel11.Multiline = True
         Me.XrLabel11.Name = "XrLabel11"
@@ -139,7 +138,7 @@ Partial Class frmRptActivity
         '
         'XrLabel20
         '
-        Me.XrLabel20.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel20.Text = Controls(""XrLabel11"").Controls(""xrlblCreated"").Text")})
+        Me.XrLabel20.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[ObservationTime]")})
         Me.XrLabel20.Font = New DevExpress.Drawing.DXFont("Arial", 8.0!)
         Me.XrLabel20.LocationFloat = New DevExpress.Utils.PointFloat(0.0!, 0.0!)
         Me.XrLabel20.Multiline = True
@@ -224,7 +223,7 @@ Partial Class frmRptActivity
         '
         'rLblChemAreaName
         '
-        Me.rLblChemAreaName.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "rLblChemAreaName.Text = Controls(""XrLabel3"").Controls(""rlblName"").Text")})
+        Me.rLblChemAreaName.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[ChemAreaName]")})
         Me.rLblChemAreaName.Font = New DevExpress.Drawing.DXFont("Arial", 16.0!)
         Me.rLblChemAreaName.LocationFloat = New DevExpress.Utils.PointFloat(254.7916!, 80.0!)
         Me.rLblChemAreaName.Multiline = True
@@ -238,7 +237,7 @@ Partial Class frmRptActivity
         '
         'rlblFacilityName
         '
-        Me.rlblFacilityName.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "rlblFacilityName.Text = Controls(""XrLabel3"").Controls(""rlblAct"").Text")})
+        Me.rlblFacilityName.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[FacilityName]")})
         Me.rlblFacilityName.Font = New DevExpress.Drawing.DXFont("Arial", 16.0!)
         Me.rlblFacilityName.LocationFloat = New DevExpress.Utils.PointFloat(254.7916!, 52.08333!)
         Me.rlblFacilityName.Multiline = True

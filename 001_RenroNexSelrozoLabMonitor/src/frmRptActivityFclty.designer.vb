@@ -75,7 +75,7 @@ Partial Class frmRptActivityFclty
         '
         'rLblChemAreaName
         '
-        Me.rLblChemAreaName.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("", "", "")})
+        Me.rLblChemAreaName.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[ChemAreaName]")})
         Me.rLblChemAreaName.Font = New DevExpress.Drawing.DXFont("", 9.75!)
         Me.rLblChemAreaName.LocationFloat = New DevExpress.Utils.PointFloat(92.2917!, 22.99999!)
         Me.rLblChemAreaName.Multiline = True
@@ -89,7 +89,7 @@ Partial Class frmRptActivityFclty
         '
         'XrLabel17
         '
-        Me.XrLabel17.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("", "", "")})
+        Me.XrLabel17.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[Notes]")})
         Me.XrLabel17.LocationFloat = New DevExpress.Utils.PointFloat(753.5417!, 0.0!)
         Me.XrLabel17.Multiline = True
         Me.XrLabel17.Name = ""
@@ -99,7 +99,7 @@ Partial Class frmRptActivityFclty
         '
         'XrLabel16
         '
-        Me.XrLabel16.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("", "", "")})
+        Me.XrLabel16.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[RFIDEPC]")})
         Me.XrLabel16.LocationFloat = New DevExpress.Utils.PointFloat(213.5418!, 46.87503!)
         Me.XrLabel16.Multiline = True
         Me.XrLabel16.Name = ""
@@ -109,7 +109,7 @@ Partial Class frmRptActivityFclty
         '
         'XrLabel15
         '
-        Me.XrLabel15.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("", "", "")})
+        Me.XrLabel15.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[StationName]")})
         Me.XrLabel15.LocationFloat = New DevExpress.Utils.PointFloat(90.41666!, 46.87503!)
         Me.XrLabel15.Multiline = True
         Me.XrLabel15.Name = ""
@@ -121,7 +121,7 @@ Partial Class frmRptActivityFclty
         '
         'XrLabel14
         '
-        Me.XrLabel14.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("", "", "")})
+        Me.XrLabel14.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[SpheraId]")})
         Me.XrLabel14.LocationFloat = New DevExpress.Utils.PointFloat(208.125!, 0.0!)
         Me.XrLabel14.Multiline = True
         Me.XrLabel14.Name = ""
@@ -131,7 +131,7 @@ Partial Class frmRptActivityFclty
         '
         'XrLabel13
         '
-        Me.XrLabel13.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("", "", "")})
+        Me.XrLabel13.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[SpheraName]")})
         Me.XrLabel13.LocationFloat = New DevExpress.Utils.PointFloat(387.2917!, 0.0!)
         Me.XrLabel13.Multiline = True
         Me.XrLabel13.Name = ""
@@ -141,7 +141,7 @@ Partial Class frmRptActivityFclty
         '
         'XrLabel12
         '
-        Me.XrLabel12.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("", "", "")})
+        Me.XrLabel12.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[CasNumber]")})
         Me.XrLabel12.LocationFloat = New DevExpress.Utils.PointFloat(303.9583!, 0.0!)
         Me.XrLabel12.Multiline = True
         Me.XrLabel12.Name = ""
@@ -151,7 +151,7 @@ Partial Class frmRptActivityFclty
         '
         'XrLabel11
         '
-        Me.XrLabel11.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("", "", "")})
+        Me.XrLabel11.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[ObsType]")})
         Me.XrLabel11.LocationFloat = New DevExpress.Utils.PointFloat(113.75!, 0.0!)
         Me.XrLabel11.Multiline = True
         Me.XrLabel11.Name = ""
@@ -161,7 +161,7 @@ Partial Class frmRptActivityFclty
         '
         'XrLabel20
         '
-        Me.XrLabel20.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("", "", "")})
+        Me.XrLabel20.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[ObservationTime]")})
         Me.XrLabel20.Font = New DevExpress.Drawing.DXFont("", 8.0!)
         Me.XrLabel20.LocationFloat = New DevExpress.Utils.PointFloat(0.0!, 0.0!)
         Me.XrLabel20.Multiline = True
@@ -246,7 +246,7 @@ Partial Class frmRptActivityFclty
         '
         'rlblFacilityName
         '
-        Me.rlblFacilityName.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("", "", "")})
+        Me.rlblFacilityName.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "[FacilityName]")})
         Me.rlblFacilityName.Font = New DevExpress.Drawing.DXFont("", 16.0!)
         Me.rlblFacilityName.LocationFloat = New DevExpress.Utils.PointFloat(254.7916!, 52.08333!)
         Me.rlblFacilityName.Multiline = True
@@ -299,7 +299,7 @@ Partial Class frmRptActivityFclty
         '
         'DsAssets1
         '
-        Me.DsAssets1.DataSetName = ""
+        Me.DsAssets1.DataSetName = "dsAssets"
         Me.DsAssets1.SchemaSerializationMode = System.Data.SchemaSerializationMode.IncludeSchema
         '
         'frmRptActivityFclty
