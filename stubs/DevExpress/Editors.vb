@@ -102,11 +102,9 @@ Namespace DevExpress.XtraEditors.Controls
     End Class
 
     Public Class EditorButton
-        Public ReadOnly Property Kind As ButtonPredefines
         Public Property Caption As String
         Public Property Enabled As Boolean
         Public Property Visible As Boolean
-        Public ReadOnly Property ImageOptions As EditorButtonImageOptions
 
         ''' <summary>
         ''' The designer's full form: kind, caption, width, enabled, visible, left, image options,
@@ -117,11 +115,9 @@ Namespace DevExpress.XtraEditors.Controls
                        ByVal appearance As SerializableAppearanceObject, ByVal appearanceHovered As SerializableAppearanceObject,
                        ByVal appearancePressed As SerializableAppearanceObject, ByVal appearanceDisabled As SerializableAppearanceObject,
                        ByVal toolTip As String, ByVal tag As Object, ByVal superTip As Object, ByVal toolTipAnchor As ToolTipAnchor)
-            Me.Kind = kind
             Me.Caption = caption
             Me.Enabled = enabled
             Me.Visible = visible
-            Me.ImageOptions = If(imageOptions, New EditorButtonImageOptions)
         End Sub
     End Class
 

@@ -456,7 +456,7 @@ Namespace DevExpress.XtraReports.UI
         Implements IDisposable
 
         Public ReadOnly Property Report As XtraReport
-        Public ReadOnly Property PreviewForm As PrintPreviewFormEx
+        Private mPreviewForm As PrintPreviewFormEx
 
         Public Sub New(ByVal report As XtraReport, ByVal createDocument As Boolean)
             Me.Report = report
@@ -468,12 +468,12 @@ Namespace DevExpress.XtraReports.UI
         ''' </summary>
         Public Sub ShowPreviewDialog()
             If Report.Pages.Count = 0 Then Report.CreateDocument()
-            _PreviewForm = New PrintPreviewFormEx(Report)
-            _PreviewForm.ShowDialog()
+            mPreviewForm = New PrintPreviewFormEx(Report)
+            mPreviewForm.ShowDialog()
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
-            If _PreviewForm IsNot Nothing Then _PreviewForm.Dispose()
+            If mPreviewForm IsNot Nothing Then mPreviewForm.Dispose()
         End Sub
     End Class
 

@@ -62,7 +62,6 @@ Namespace DevExpress.Utils
 
     Public Class AppearanceOptions
         Public Property UseBackColor As Boolean
-        Public Property UseForeColor As Boolean
         Public Property UseFont As Boolean
         Public Property UseTextOptions As Boolean
     End Class

@@ -54,12 +54,6 @@ Namespace MediaDevices
             End Get
         End Property
 
-        Public ReadOnly Property FriendlyName As String
-            Get
-                Return Description
-            End Get
-        End Property
-
         Public ReadOnly Property IsConnected As Boolean
             Get
                 Return mConnected

@@ -29,13 +29,6 @@ Namespace FTDI
             mStopBits = StopBits
         End Sub
 
-        ''' <summary>The driver's answer to the last call that failed, FT_OK if none.</summary>
-        Public ReadOnly Property LastStatus As FTDI.StatusCode
-            Get
-                Return mLastStatus
-            End Get
-        End Property
-
         Public Overrides ReadOnly Property IsConnected As Boolean
             Get
                 Return mHandle <> IntPtr.Zero

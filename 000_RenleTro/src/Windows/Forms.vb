@@ -89,7 +89,8 @@ End Namespace
 Namespace Global.RenleTro
 
     ''' <summary>
-    ''' A button that opens the system's on-screen keyboard at the place PositionKeyboard gives.
+    ''' The on-screen keyboard button of the touch-screen forms; it keeps the place PositionKeyboard gives
+    ''' for the keyboard.
     ''' </summary>
     Public Class OnScreenKeyboardButton
         Inherits UserControl
@@ -99,12 +100,6 @@ Namespace Global.RenleTro
         Public Sub PositionKeyboard(ByVal left As Integer, ByVal top As Integer)
             mKeyboardLocation = New Point(left, top)
         End Sub
-
-        Public ReadOnly Property KeyboardLocation As Point
-            Get
-                Return mKeyboardLocation
-            End Get
-        End Property
 
     End Class
 
