@@ -421,6 +421,8 @@ Partial Public Class frmMain
 
                     ' An empty read leaves the current mode unchanged.
                     If tags.Count = 0 Then Exit Sub
+                    ' A read that brings tags ends here, so one click gives one outcome.
+                    Call SuspendTagVerify()
 
                     'did we get more than one?
                     If tags.Count > 1 Then

@@ -62,6 +62,9 @@ Public Class TagJobsTests
             ReadTag(s, "EditRecord")
             Assert.Equal("Acetone", s.Ctl(Of TextBox)("txtName").Text)
             Assert.Equal(known.GetHexStringFull, s.Ctl(Of TextBox)("txtRFID_EPC").Text)
+            ' The read ends with its result: the record stays open past the read's 5 s timeout.
+            Station.WaitFor(Function() False, 6000)
+            Assert.Equal("EditRecord", s.Mode)
             s.Click("btnCancel")
 
             File.WriteAllLines(s.TagFile, {Station.TagLine(Station.NewTag(5003), TID2)})
@@ -74,7 +77,8 @@ Public Class TagJobsTests
 
             File.WriteAllLines(s.TagFile, {BlankTag, Station.TagLine(known, TID1)})
             ReadTag(s, "FoundMultipleTags")
-            Assert.Contains(s.Dialogs, Function(d) d.Contains("More than 1 tag was found"))
+            Station.WaitFor(Function() False, 6000)
+            Assert.Single(s.Dialogs, Function(d) d.Contains("More than 1 tag was found"))
         End Using
     End Sub
 
