@@ -75,7 +75,7 @@ Partial Class frmPhysInvReport
         '
         'XrLabel17
         '
-        Me.XrLabel17.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel17.Text = Iif(IsDBNull(FieldValue), ' ', FieldValue)")})
+        Me.XrLabel17.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel17.Text = Iif(IsDBNull(TimeStamp), ' ', TimeStamp)")})
         Me.XrLabel17.LocationFloat = New DevExpress.Utils.PointFloat(845.0001!, 0.0!)
         Me.XrLabel17.Multiline = True
         Me.XrLabel17.Name = "XrLabel17"
@@ -86,7 +86,7 @@ Partial Class frmPhysInvReport
         '
         'XrLabel16
         '
-        Me.XrLabel16.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel16.Text = Iif(IsDBNull(FieldValue), ' ', FieldValue)")})
+        Me.XrLabel16.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel16.Text = Iif(IsDBNull(Status), ' ', Status)")})
         Me.XrLabel16.LocationFloat = New DevExpress.Utils.PointFloat(718.3334!, 0.0!)
         Me.XrLabel16.Multiline = True
         Me.XrLabel16.Name = "XrLabel16"
@@ -96,7 +96,7 @@ Partial Class frmPhysInvReport
         '
         'XrLabel15
         '
-        Me.XrLabel15.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel15.Text = Iif(IsDBNull(FieldValue), ' ', FieldValue)")})
+        Me.XrLabel15.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel15.Text = Iif(IsDBNull(Name), ' ', Name)")})
         Me.XrLabel15.LocationFloat = New DevExpress.Utils.PointFloat(343.9583!, 0.0!)
         Me.XrLabel15.Multiline = True
         Me.XrLabel15.Name = "XrLabel15"
@@ -106,7 +106,7 @@ Partial Class frmPhysInvReport
         '
         'XrLabel14
         '
-        Me.XrLabel14.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel14.Text = Iif(IsDBNull(FieldValue), ' ', FieldValue)")})
+        Me.XrLabel14.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel14.Text = Iif(IsDBNull(RFIDTID), ' ', RFIDTID)")})
         Me.XrLabel14.LocationFloat = New DevExpress.Utils.PointFloat(0.0!, 0.0!)
         Me.XrLabel14.Multiline = True
         Me.XrLabel14.Name = "XrLabel14"
@@ -344,7 +344,7 @@ Partial Class frmPhysInvReport
         '
         'XrLabel20
         '
-        Me.XrLabel20.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel20.Text = Iif(IsDBNull(FieldValue), '', FieldValue)")})
+        Me.XrLabel20.ExpressionBindings.AddRange(New DevExpress.XtraReports.UI.ExpressionBinding() {New DevExpress.XtraReports.UI.ExpressionBinding("BeforePrint", "Text", "XrLabel20.Text = Iif(IsDBNull(SpheraId), '', SpheraId)")})
         Me.XrLabel20.LocationFloat = New DevExpress.Utils.PointFloat(567.2916!, 0.0!)
         Me.XrLabel20.Multiline = True
         Me.XrLabel20.Name = "XrLabel20"

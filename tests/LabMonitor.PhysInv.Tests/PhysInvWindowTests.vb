@@ -41,14 +41,22 @@ Public Class PhysInvWindowTests
         H.AddAsset("3034257BF7194E4000000A04", 101, 12, "DNL", 5004, "Hydrochloric acid 37%")
     End Sub
 
-    Private Shared Function Query(ByVal File As String, ByVal Sql As String) As List(Of String)
+    ''' <summary>
+    ''' Runs Sql on the file with Values as its parameters @p0, @p1, ...
+    ''' </summary>
+    Private Shared Function Query(ByVal File As String, ByVal Sql As String, ParamArray Values() As Object) As List(Of String)
         Dim rows As New List(Of String)
         Using conn As New SQLiteConnection("Data Source=" & File & ";Enlist=False")
             conn.Open()
-            Using cmd As New SQLiteCommand(Sql, conn), rdr As SQLiteDataReader = cmd.ExecuteReader
-                While rdr.Read
-                    rows.Add(String.Join("|", Enumerable.Range(0, rdr.FieldCount).Select(Function(i) rdr(i).ToString)))
-                End While
+            Using cmd As New SQLiteCommand(Sql, conn)
+                For i As Integer = 0 To Values.Length - 1
+                    cmd.Parameters.AddWithValue("@p" & i, Values(i))
+                Next
+                Using rdr As SQLiteDataReader = cmd.ExecuteReader
+                    While rdr.Read
+                        rows.Add(String.Join("|", Enumerable.Range(0, rdr.FieldCount).Select(Function(i) rdr(i).ToString)))
+                    End While
+                End Using
             End Using
         End Using
         Return rows
@@ -116,8 +124,8 @@ Public Class PhysInvWindowTests
                       Harness.Click(w, "btnNewInventory")
                       Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
                       Dim id As String = H.Inventories.Single.InventoryId
-                      Query(H.HandheldFile, "UPDATE tblPhysInvDetail SET Status = 'FND' WHERE RFIDEPC = '" & EPC2 & "'")
-                      Query(H.HandheldFile, "INSERT INTO tblPhysInvDetail VALUES ('" & id & "', '3034257BF7194E4000000A09', 'E2801234', 5001, 'Acetone', 'NEW', '2026-12-15 10:00:00')")
+                      Query(H.HandheldFile, "UPDATE tblPhysInvDetail SET Status = 'FND' WHERE RFIDEPC = @p0", EPC2)
+                      Query(H.HandheldFile, "INSERT INTO tblPhysInvDetail VALUES (@p0, '3034257BF7194E4000000A09', 'E2801234', 5001, 'Acetone', 'NEW', '2026-12-15 10:00:00')", id)
                       H.Messages.Clear()
 
                       Harness.Click(w, "btnUploadPhysInv")
@@ -128,6 +136,12 @@ Public Class PhysInvWindowTests
                                    H.Details(id).Select(Function(d) d.RFIDEPC & "|" & d.Status & "|" & d.RowTransfered).OrderBy(Function(x) x))
                       Assert.False(File.Exists(H.HandheldFile))
                       Assert.Equal({"CLO"}, GridRows(w).Select(Function(r) CStr(r("PhysInvStatus"))))
+
+                      ' The row's edit button previews the count's report: its header and each counted line.
+                      GetType(frmPhysInvMain).GetMethod("btnPIEdit_ButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(w, {Nothing, Nothing})
+                      Assert.Contains("Physical Inventory Report", H.Previews)
+                      Assert.Contains("Organic Synthesis Lab", H.Previews)
+                      Assert.Subset(H.Previews.ToHashSet, New HashSet(Of String) From {"Acetone", "Methanol", "INV", "FND", "NEW", "E2801234", "5002"})
                   End Using
               End Sub)
     End Sub
@@ -146,11 +160,11 @@ Public Class PhysInvWindowTests
     End Sub
 
     ''' <summary>
-    ''' The row's edit button previews the report of that inventory; Cancel PI cancels the one
-    ''' selected, and with none to select asks for one; Cancel closes the window.
+    ''' Cancel PI cancels the inventory selected, and with none to select asks for one; Cancel
+    ''' closes the window.
     ''' </summary>
     <Fact>
-    Public Sub Edit_previews_the_report_Cancel_PI_cancels_the_selected_inventory_and_Cancel_closes()
+    Public Sub Cancel_PI_cancels_the_selected_inventory_and_Cancel_closes()
         H.Reset(Docked:=True)
         H.Run(Sub()
                   Using w As frmPhysInvMain = H.OpenWindow
@@ -162,11 +176,6 @@ Public Class PhysInvWindowTests
         H.AddInventory("2026-01-05-09-00-00", 101, 11, "OPN")
         H.Run(Sub()
                   Dim w As frmPhysInvMain = H.OpenWindow
-                  GetType(frmPhysInvMain).GetMethod("btnPIEdit_ButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(w, {Nothing, Nothing})
-                  Assert.Contains("Physical Inventory Report", H.Previews)
-                  Assert.Contains("North Research Campus", H.Previews)
-                  Assert.Contains("Area 11", H.Previews)
-
                   Harness.Click(w, "btnCancelPI")
                   Assert.Equal(PhysInvStat.Cancelled.Code, H.Inventories.Single.PhysInvStatus)
                   Assert.Equal({PhysInvStat.Cancelled.Code}, GridRows(w).Select(Function(r) CStr(r("PhysInvStatus"))))
