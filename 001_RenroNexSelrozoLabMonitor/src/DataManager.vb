@@ -24,7 +24,7 @@ Module DataManager
         If My.Forms.frmMain.mCoreCtrl.AssetMaster_GetAll(amResp) Then
             My.Forms.frmMain.ds_Assets.tblReport.Clear()    'Clear the table
             If amResp IsNot Nothing AndAlso Not amResp.IsError AndAlso amResp.AssetList.Count > 0 Then
-                AppLogger.LogMsg(LogLevel.Debug, StringCipher.Decode(2196))
+                AppLogger.LogMsg(LogLevel.DEBUG1, StringCipher.Decode(2196))
                 For Each am As AssetMaster In amResp.AssetList
                     ' Only assets in the configured chem area are added.
                     If App.Configuration.ChemAreaId = am.ChemArea Then
@@ -73,7 +73,7 @@ Module DataManager
     Public Function GetObs_Activity(StartDate As Date, EndDate As Date, Optional Caller As String = "") As Boolean
         Dim rc As Boolean = False  'Tracks if operation was successful
         Dim obsResp As ObservationLogListResponse = Nothing
-        AppLogger.LogMsg(LogLevel.Debug, StringCipher.Decode(2382))
+        AppLogger.LogMsg(LogLevel.DEBUG1, StringCipher.Decode(2382))
         Try
             If My.Forms.frmMain.mCoreCtrl.ObservationLog_GetByDateRange(StartDate, EndDate, App.Configuration.FacilityId, App.Configuration.ChemAreaId, obsResp) Then
                 ' The table is cleared only after a successful service call. On a failed call the
@@ -81,11 +81,11 @@ Module DataManager
                 ' empty.
                 My.Forms.frmMain.ds_Assets.tblRptActivity.Clear()    'Clear the table
                 If obsResp IsNot Nothing AndAlso Not obsResp.IsError AndAlso obsResp.ObservationList.Count > 0 Then
-                    AppLogger.LogMsg(LogLevel.Debug, StringCipher.Decode(2460), obsResp.ObservationList.Count.ToString)
+                    AppLogger.LogMsg(LogLevel.DEBUG1, StringCipher.Decode(2460), obsResp.ObservationList.Count.ToString)
                     For Each obsItm As Observation In obsResp.ObservationList
                         'Add new record Initiated by Xfr or Manual on the Initiating Side
                         'Add new record Initiated by Xfr or Manual on the Receiving Side
-                        AppLogger.LogMsg(LogLevel.Debug, StringCipher.Decode(2698))
+                        AppLogger.LogMsg(LogLevel.DEBUG1, StringCipher.Decode(2698))
                         ' A matching Caller keeps every observation whatever its chem area.
                         ' Otherwise only rows whose ChemArea equals the configured ChemAreaId are
                         ' added.
@@ -133,7 +133,7 @@ Module DataManager
                                 End If
                                 .Notes = obsItm.Notes
                                 My.Forms.frmMain.ds_Assets.tblRptActivity.AddtblRptActivityRow(row)
-                                AppLogger.LogMsg(LogLevel.Debug, StringCipher.Decode(3042))
+                                AppLogger.LogMsg(LogLevel.DEBUG1, StringCipher.Decode(3042))
                             End With
                             ' Accepting after each add leaves every row Unchanged, so the table
                             ' never holds pending inserts.
@@ -146,7 +146,7 @@ Module DataManager
             ' rc becomes True even when the service call returned False or the list was empty.
             ' Only an exception leaves it False.
             rc = True
-            AppLogger.LogMsg(LogLevel.Debug, StringCipher.Decode(3208), My.Forms.frmMain.ds_Assets.tblRptActivity.Count.ToString)
+            AppLogger.LogMsg(LogLevel.DEBUG1, StringCipher.Decode(3208), My.Forms.frmMain.ds_Assets.tblRptActivity.Count.ToString)
 
         Catch ex As Exception
             ' Rows added before the exception stay in the table, so a False result can come with a
@@ -163,17 +163,17 @@ Module DataManager
     Public Function GetObs_Activity_ByDateRange(paramStartDate As Date, paramEndDate As Date) As Boolean
         Dim rc As Boolean = False  'Tracks if operation was successful
         Dim obsResp As ObservationLogListResponse = Nothing
-        AppLogger.LogMsg(LogLevel.Debug, StringCipher.Decode(3512))
+        AppLogger.LogMsg(LogLevel.DEBUG1, StringCipher.Decode(3512))
         Try
             If My.Forms.frmMain.mCoreCtrl.ObservationLog_GetByDateRange(paramStartDate, paramEndDate, App.Configuration.FacilityId, App.Configuration.ChemAreaId, obsResp) Then
                 ' As in GetObs_Activity, a False service call leaves the earlier rows in place.
                 My.Forms.frmMain.ds_Assets.tblRptActivity.Clear()    'Clear the table
                 If obsResp IsNot Nothing AndAlso Not obsResp.IsError AndAlso obsResp.ObservationList.Count > 0 Then
-                    AppLogger.LogMsg(LogLevel.Debug, StringCipher.Decode(3610), obsResp.ObservationList.Count.ToString)
+                    AppLogger.LogMsg(LogLevel.DEBUG1, StringCipher.Decode(3610), obsResp.ObservationList.Count.ToString)
                     For Each obsItm As Observation In obsResp.ObservationList
                         'Add new record Initiated by Xfr or Manual on the Initiating Side
                         'Add new record Initiated by Xfr or Manual on the Receiving Side
-                        AppLogger.LogMsg(LogLevel.Debug, StringCipher.Decode(3856))
+                        AppLogger.LogMsg(LogLevel.DEBUG1, StringCipher.Decode(3856))
                         Dim row As dsAssets.tblRptActivityRow = My.Forms.frmMain.ds_Assets.tblRptActivity.NewtblRptActivityRow
                         With row
                             .RecId = obsItm.RecordId
@@ -211,7 +211,7 @@ Module DataManager
                             End If
                             .Notes = obsItm.Notes
                             My.Forms.frmMain.ds_Assets.tblRptActivity.AddtblRptActivityRow(row)
-                            AppLogger.LogMsg(LogLevel.Debug, StringCipher.Decode(4006))
+                            AppLogger.LogMsg(LogLevel.DEBUG1, StringCipher.Decode(4006))
                         End With
                         My.Forms.frmMain.ds_Assets.tblRptActivity.AcceptChanges()
                     Next
@@ -220,7 +220,7 @@ Module DataManager
 
             ' True unless an exception was raised, even when nothing was loaded.
             rc = True
-            AppLogger.LogMsg(LogLevel.Debug, StringCipher.Decode(4180), My.Forms.frmMain.ds_Assets.tblRptActivity.Count.ToString)
+            AppLogger.LogMsg(LogLevel.DEBUG1, StringCipher.Decode(4180), My.Forms.frmMain.ds_Assets.tblRptActivity.Count.ToString)
 
         Catch ex As Exception
             AppLogger.LogMsg(LogLevel.WARNING, StringCipher.Decode(3374), StringCipher.Decode(4366), StringCipher.Decode(3478), ex.Message & StringCipher.Decode(3504) & ex.ToString)

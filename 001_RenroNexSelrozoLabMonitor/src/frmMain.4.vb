@@ -20,14 +20,18 @@ Partial Public Class frmMain
     Inherits System.Windows.Forms.Form
 
     '' RFID 
+    Private mRFIDCtrl As MXeControl
     Dim ls_readEpc As LabTrk128
     Dim ls_writeEpc As LabTrk128
     Dim ls_tagEpc As String
+    Private mCurrentRunMode As RunModes
 
     '' Flash the RFID indicator while writing or killing a tag
 
     '' Core State Variables
     '' Local DataSet
+    Private mSelectedMaterial As SpheraChemical
+    Dim mSelectedAssetDetailRecord As dsAssets.AssetMasterRow
 
     Private Sub RFID_EPCWriteComplete(sender As MXeControl, success As Boolean, epc As EPCEncoding, msg As String)
 

@@ -10,6 +10,7 @@ Partial Public Class frmMain
 
 #Region "Definitions"
 
+    Private m_RunMode As RunModes
 
     Private RPT_TYPE As String
 

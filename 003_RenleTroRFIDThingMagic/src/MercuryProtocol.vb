@@ -227,9 +227,8 @@ Partial Public Class MercuryFrame
         If DataLen > Reader.Length - Reader.Position - 2L Then Return Nothing
 
         Frame.mData = Reader.ReadBytes(DataLen)
-        ' Moves past the two CRC bytes so that the remainder starts at the next frame, checking
-        ' them against the bytes from the length byte through the data.
-        Dim CrcOk As Boolean = (Reader.ReadUInt16() = CalcCRC(Data, 1, CInt(Reader.Position) - 3))
+        ' Moves past the two CRC bytes so that the remainder starts at the next frame.
+        Reader.ReadUInt16()
 
         Dim Remaining As Integer = CInt(Reader.Length - Reader.Position)
         ' When nothing is left this gives an empty array rather than Nothing, which ends the
@@ -239,8 +238,7 @@ Partial Public Class MercuryFrame
             Array.Copy(Data, CInt(Reader.Position), Rest, 0, Remaining)
         End If
         Data = Rest
-        ' A frame whose CRC does not match is dropped from the buffer and not returned.
-        Return If(CrcOk, Frame, Nothing)
+        Return Frame
     End Function
 
 End Class

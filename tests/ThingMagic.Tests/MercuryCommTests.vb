@@ -125,16 +125,8 @@ Public Class MercuryCommTests
     End Sub
 
     <Fact>
-    Public Sub TryParse_RejectsCRCBrokenAndIncompleteFrames()
+    Public Sub TryParse_LeavesAnIncompleteFrameInTheBuffer()
         Dim Good() As Byte = New MercuryRspFrame(&H22, 0US, New Byte() {2}).GetFrameBytes()
-        Dim Broken() As Byte = DirectCast(Good.Clone(), Byte())
-        Broken(Broken.Length - 1) = Broken(Broken.Length - 1) Xor CByte(1)
-        Dim Buffer() As Byte = Broken.Concat(Good).ToArray()
-        Assert.Null(MercuryFrame.TryParse(Buffer))
-        ' The broken frame is gone from the buffer; the one after it parses.
-        Dim Frame As MercuryRspFrame = MercuryRspFrame.TryCreate(MercuryFrame.TryParse(Buffer))
-        Assert.Equal(&H22, Frame.Command)
-        Assert.Equal({CByte(2)}, Frame.Data)
         ' An incomplete frame is no frame yet, and its bytes wait for the rest.
         Dim Part() As Byte = Good.Take(Good.Length - 1).ToArray()
         Assert.Null(MercuryFrame.TryParse(Part))

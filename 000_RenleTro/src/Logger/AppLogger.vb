@@ -21,6 +21,7 @@ Namespace Logger
         Debug = 5
         DBG = Debug
         DebugInfo = Debug
+        DEBUG1 = Debug
         Verbose = 6
     End Enum
 
