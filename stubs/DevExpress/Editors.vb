@@ -84,15 +84,10 @@ End Namespace
 Namespace DevExpress.XtraEditors.Controls
 
     Public Enum ButtonPredefines
-        Ellipsis
         Glyph
-        OK
-        Close
-        Delete
     End Enum
 
     Public Enum TextEditStyles
-        Standard
         DisableTextEditor
         HideTextEditor
     End Enum

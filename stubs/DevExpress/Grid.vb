@@ -207,9 +207,7 @@ End Namespace
 Namespace DevExpress.XtraGrid.Views.Base
 
     Public Enum ScrollVisibility
-        Auto
         Always
-        Never
     End Enum
 
     Public MustInherit Class BaseView
@@ -231,9 +229,6 @@ End Namespace
 Namespace DevExpress.XtraGrid.Views.Grid
 
     Public Enum DrawFocusRectStyle
-        None
-        CellFocus
-        RowFocus
         RowFullFocus
     End Enum
 

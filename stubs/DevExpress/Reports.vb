@@ -23,10 +23,8 @@ Namespace DevExpress.XtraPrinting
     End Enum
 
     Public Enum PageInfo
-        None
         Number
         NumberOfTotal
-        DateTime
     End Enum
 
     Public Structure PaddingInfo
@@ -89,12 +87,10 @@ Namespace DevExpress.XtraReports.UI
     End Enum
 
     Public Class ExpressionBinding
-        Public Property EventName As String
         Public Property PropertyName As String
         Public Property Expression As String
 
         Public Sub New(ByVal eventName As String, ByVal propertyName As String, ByVal expression As String)
-            Me.EventName = eventName
             Me.PropertyName = propertyName
             Me.Expression = expression
         End Sub
@@ -374,22 +370,10 @@ Namespace DevExpress.XtraReports.UI
         Private Function ControlText(ByVal c As XRControl, ByVal row As Object) As String
             Dim b As ExpressionBinding = c.ExpressionBindings.FirstOrDefault(Function(x) String.Equals(x.PropertyName, "Text", StringComparison.OrdinalIgnoreCase) AndAlso Not String.IsNullOrWhiteSpace(x.Expression))
             If b Is Nothing Then Return c.Text
-            Dim value As Object = New ReportExpression(b.Expression, c, Me).Evaluate(row)
+            Dim value As Object = New ReportExpression(b.Expression, c).Evaluate(row)
             If value Is Nothing OrElse IsDBNull(value) Then Return String.Empty
             If String.IsNullOrEmpty(c.TextFormatString) Then Return Convert.ToString(value)
             Return String.Format(c.TextFormatString, value)
-        End Function
-
-        ''' <summary>
-        ''' Finds a control of the report by name (for Controls("name") in expressions).
-        ''' </summary>
-        Friend Function FindControl(ByVal name As String, ByVal within As IEnumerable(Of XRControl)) As XRControl
-            For Each c In If(within, Bands.Cast(Of XRControl)())
-                If String.Equals(c.Name, name, StringComparison.OrdinalIgnoreCase) Then Return c
-                Dim inner As XRControl = FindControl(name, c.Controls)
-                If inner IsNot Nothing Then Return inner
-            Next
-            Return Nothing
         End Function
 
 #End Region

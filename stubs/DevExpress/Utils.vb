@@ -4,29 +4,21 @@ Option Explicit On
 Namespace DevExpress.Utils
 
     Public Enum DefaultBoolean
-        [True]
         [False]
         [Default]
     End Enum
 
     Public Enum HorzAlignment
-        [Default]
         Near
-        Center
-        Far
     End Enum
 
     Public Enum FormatType
-        None
         Numeric
         DateTime
-        Custom
     End Enum
 
     Public Enum ToolTipAnchor
         [Default]
-        [Object]
-        Cursor
     End Enum
 
     ''' <summary>
@@ -132,13 +124,10 @@ Namespace DevExpress.Data
         Max
         Count
         Average
-        Custom
-        None
     End Enum
 
     Public Enum ColumnSortOrder
         None
-        Ascending
         Descending
     End Enum
 

@@ -16,42 +16,19 @@ Namespace FTDI
         ''' <summary>FT_STATUS, the result of every D2XX call.</summary>
         Public Enum StatusCode As UInt32
             FT_OK = 0
-            FT_INVALID_HANDLE = 1
             FT_DEVICE_NOT_FOUND = 2
-            FT_DEVICE_NOT_OPENED = 3
-            FT_IO_ERROR = 4
-            FT_INSUFFICIENT_RESOURCES = 5
-            FT_INVALID_PARAMETER = 6
-            FT_INVALID_BAUD_RATE = 7
-            FT_DEVICE_NOT_OPENED_FOR_ERASE = 8
-            FT_DEVICE_NOT_OPENED_FOR_WRITE = 9
-            FT_FAILED_TO_WRITE_DEVICE = 10
-            FT_EEPROM_READ_FAILED = 11
-            FT_EEPROM_WRITE_FAILED = 12
-            FT_EEPROM_ERASE_FAILED = 13
-            FT_EEPROM_NOT_PRESENT = 14
-            FT_EEPROM_NOT_PROGRAMMED = 15
-            FT_INVALID_ARGS = 16
-            FT_NOT_SUPPORTED = 17
-            FT_OTHER_ERROR = 18
         End Enum
 
         Public Enum Data_Bits As Byte
-            Seven = 7
             Eight = 8
         End Enum
 
         Public Enum Parity As Byte
             None = 0
-            Odd = 1
-            Even = 2
-            Mark = 3
-            Space = 4
         End Enum
 
         Public Enum Stop_Bits As Byte
             One = 0
-            Two = 2
         End Enum
 
         ''' <summary>One entry of the driver's device list.</summary>
