@@ -1,6 +1,4 @@
-Imports System.Configuration
 Imports System.ServiceModel
-Imports System.ServiceModel.Configuration
 Imports CoreStandIn
 
 ''' <summary>
@@ -18,7 +16,7 @@ Public NotInheritable Class StandIn
     ''' Data is the seed file's unless a running service's data is handed on (a restart).
     ''' </summary>
     Public Sub New(Optional ByVal Data As CoreData = Nothing)
-        If s_Port = 0 Then s_Port = PointEndpointsAtFreePort()
+        If s_Port = 0 Then s_Port = TestSupport.PointEndpointsAtFreePort()
         Me.Data = If(Data, New CoreData(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CoreSeed.txt")))
         m_Host = CoreStandIn.CoreStandIn.Open(New CoreService(Me.Data), s_Port)
     End Sub
@@ -28,37 +26,12 @@ Public NotInheritable Class StandIn
     End Sub
 
     ''' <summary>
-    ''' The client section is changed where the configuration system keeps it: Mono reads the file
-    ''' once and its RefreshSection does nothing.
+    ''' The observations the service holds, read under the data lock.
     ''' </summary>
-    Private Shared Function PointEndpointsAtFreePort() As Integer
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-        Dim client As ClientSection = CType(ConfigurationManager.GetSection("system.serviceModel/client"), ClientSection)
-        For Each ep As ChannelEndpointElement In client.Endpoints
-            ep.Address = New UriBuilder(ep.Address) With {.Port = port}.Uri
-        Next
-        Return port
-    End Function
-
-    ''' <summary>
-    ''' The stored asset of an EPC, read under the data lock.
-    ''' </summary>
-    Public Function Asset(ByVal EPC As String) As AssetMaster
+    Public Function Observations() As List(Of Observation)
         SyncLock Data.SyncRoot
-            Return Data.FindAsset(EPC)
+            Return Data.Observations.ToList
         End SyncLock
-    End Function
-
-    Public Shared Function WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Timeout_ms As Integer = 15000) As Boolean
-        Dim sw As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew
-        While Not Condition()
-            If sw.ElapsedMilliseconds > Timeout_ms Then Return False
-            Threading.Thread.Sleep(50)
-        End While
-        Return True
     End Function
 
     ''' <summary>

@@ -1,7 +1,4 @@
-Imports System.Configuration
 Imports System.Reflection
-Imports System.ServiceModel
-Imports System.ServiceModel.Configuration
 Imports System.Threading
 Imports CoreStandIn
 Imports DevExpress.XtraPrinting.Preview
@@ -35,11 +32,12 @@ Public NotInheritable Class Harness
     Private m_Ui As Control
 
     Private Sub New()
+        TestSupport.KeepAsFound(Path.Combine(CoreClientControl.GetCommonAppDataPath(), "TagStore"), Path.Combine(CommonDataFolder(), "Configuration.xml"))
         Environment.SetEnvironmentVariable("MEDIADEVICES_ROOT", Path.Combine(Root, "MediaDevices"))
         Directory.CreateDirectory(Path.Combine(Root, "Desktop"))
         AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Directory.Delete(Root, True)
         Data = New CoreData(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CoreSeed.txt"))
-        CoreStandIn.CoreStandIn.Open(New CoreService(Data), PointEndpointAtFreePort())
+        CoreStandIn.CoreStandIn.Open(New CoreService(Data), TestSupport.PointEndpointsAtFreePort())
 
         With App.Configuration
             .FacilityId = 101 : .FacilityName = "North Research Campus"
@@ -70,24 +68,9 @@ Public NotInheritable Class Harness
                 Main.Show()
                 ' The program starts its Core connection the way Options restarts it.
                 If Main.mCoreCtrl Is Nothing Then GetType(frmMain).GetMethod("StartCore", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(Main, {SERIAL})
-                Assert.True(WaitFor(Function() Main.mCoreAuthenticated), "the program did not authenticate with the Core: " & If(Main.mCoreCtrl Is Nothing, "no control", Main.mCoreCtrl.LastErrorCode.ToString & " " & Main.mCoreCtrl.LastErrorMessage & " " & Main.mCoreCtrl.IsConnected))
+                Assert.True(TestSupport.WaitFor(Function() Main.mCoreAuthenticated), "the program did not authenticate with the Core: " & If(Main.mCoreCtrl Is Nothing, "no control", Main.mCoreCtrl.LastErrorCode.ToString & " " & Main.mCoreCtrl.LastErrorMessage & " " & Main.mCoreCtrl.IsConnected))
             End Sub)
     End Sub
-
-    ''' <summary>
-    ''' Points the program's Core endpoint at a free port, where the configuration system keeps it.
-    ''' </summary>
-    Private Shared Function PointEndpointAtFreePort() As Integer
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-        Dim client As ClientSection = CType(ConfigurationManager.GetSection("system.serviceModel/client"), ClientSection)
-        For Each ep As ChannelEndpointElement In client.Endpoints
-            ep.Address = New UriBuilder(ep.Address) With {.Port = port}.Uri
-        Next
-        Return port
-    End Function
 
     ''' <summary>
     ''' Reads and closes every message box and report preview that is open.
@@ -118,19 +101,6 @@ Public NotInheritable Class Harness
                                       End Sub))
         If err IsNot Nothing Then Throw New Exception(err.Message, err)
     End Sub
-
-    ''' <summary>
-    ''' Waits on the windows' thread, serving its messages, until the condition holds.
-    ''' </summary>
-    Public Shared Function WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Timeout_ms As Integer = 20000) As Boolean
-        Dim sw As Stopwatch = Stopwatch.StartNew
-        While Not Condition()
-            If sw.ElapsedMilliseconds > Timeout_ms Then Return False
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
-        Return True
-    End Function
 
     ''' <summary>
     ''' A fresh start for one test: no inventories and no assets on the Core, nothing on the

@@ -69,7 +69,7 @@ Public Class PhysInvWindowTests
         H.Run(Sub()
                   Using w As frmPhysInvMain = H.OpenWindow
                       Harness.Click(w, "btnNewInventory")
-                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.True(TestSupport.WaitFor(Function() H.Messages.Count > 0))
                       Assert.Equal("Inventory created!", H.Messages.Last)
                       Dim inv As PhysInvMaster = H.Inventories.Single
                       Assert.Equal({"OPN", "101", "11"}, {inv.PhysInvStatus, CStr(inv.Facility), CStr(inv.ChemArea)})
@@ -91,7 +91,7 @@ Public Class PhysInvWindowTests
         H.Run(Sub()
                   Using w As frmPhysInvMain = H.OpenWindow
                       Harness.Click(w, "btnNewInventory")
-                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.True(TestSupport.WaitFor(Function() H.Messages.Count > 0))
                       Assert.StartsWith("No Handhelds docked.", H.Messages.Last)
                       Assert.Empty(H.Inventories)
                   End Using
@@ -102,7 +102,7 @@ Public Class PhysInvWindowTests
         H.Run(Sub()
                   Using w As frmPhysInvMain = H.OpenWindow
                       Harness.Click(w, "btnNewInventory")
-                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.True(TestSupport.WaitFor(Function() H.Messages.Count > 0))
                       Assert.Equal({"Inventory already present and open"}, H.Messages)
                       Assert.Single(H.Inventories)
                       Assert.False(File.Exists(H.HandheldFile))
@@ -122,14 +122,14 @@ Public Class PhysInvWindowTests
         H.Run(Sub()
                   Using w As frmPhysInvMain = H.OpenWindow
                       Harness.Click(w, "btnNewInventory")
-                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.True(TestSupport.WaitFor(Function() H.Messages.Count > 0))
                       Dim id As String = H.Inventories.Single.InventoryId
                       Query(H.HandheldFile, "UPDATE tblPhysInvDetail SET Status = 'FND' WHERE RFIDEPC = @p0", EPC2)
                       Query(H.HandheldFile, "INSERT INTO tblPhysInvDetail VALUES (@p0, '3034257BF7194E4000000A09', 'E2801234', 5001, 'Acetone', 'NEW', '2026-12-15 10:00:00')", id)
                       H.Messages.Clear()
 
                       Harness.Click(w, "btnUploadPhysInv")
-                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.True(TestSupport.WaitFor(Function() H.Messages.Count > 0))
                       Assert.Equal({"Inventory Uploaded for: " & id & " also removed from HH"}, H.Messages)
                       Assert.Equal("CLO", H.Inventories.Single.PhysInvStatus)
                       Assert.Equal({EPC1 & "|INV|True", EPC2 & "|FND|True", "3034257BF7194E4000000A09|NEW|True"},
@@ -153,7 +153,7 @@ Public Class PhysInvWindowTests
         H.Run(Sub()
                   Using w As frmPhysInvMain = H.OpenWindow
                       Harness.Click(w, "btnUploadPhysInv")
-                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.True(TestSupport.WaitFor(Function() H.Messages.Count > 0))
                       Assert.Equal({"No open inventory for this area"}, H.Messages)
                   End Using
               End Sub)
@@ -169,7 +169,7 @@ Public Class PhysInvWindowTests
         H.Run(Sub()
                   Using w As frmPhysInvMain = H.OpenWindow
                       Harness.Click(w, "btnCancelPI")
-                      Assert.True(Harness.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.True(TestSupport.WaitFor(Function() H.Messages.Count > 0))
                       Assert.Equal({"Select only one Inventory to cancel"}, H.Messages)
                   End Using
               End Sub)

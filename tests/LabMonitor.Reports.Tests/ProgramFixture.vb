@@ -1,6 +1,4 @@
-Imports System.Configuration
 Imports System.ServiceModel
-Imports System.ServiceModel.Configuration
 Imports CoreStandIn
 Imports ReaderStandIn
 
@@ -26,8 +24,7 @@ Public NotInheritable Class ProgramFixture
     Public Sub New()
         IO.Directory.CreateDirectory(Folder)
         ' The Core client's disk store would hand earlier runs' observations to this service.
-        Dim store As String = IO.Path.Combine(CommonDataFolder(), "TagStore")
-        If IO.Directory.Exists(store) Then IO.Directory.Delete(store, True)
+        TestSupport.KeepAsFound(IO.Path.Combine(CoreClientControl.GetCommonAppDataPath(), "TagStore"), IO.Path.Combine(CommonDataFolder(), "Configuration.xml"))
 
         Data = New CoreData(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CoreSeed.txt"))
         ' The reader on a serial line sends "^" and its serial number as its activation key.
@@ -44,7 +41,7 @@ Public NotInheritable Class ProgramFixture
         ' An observation older than the report's default 30 days.
         Data.Observations.Add(New Observation With {.RecordId = 9, .ObservationTime = Date.Now.AddDays(-40), .EPCData = "3034257BF7194E4000000009", .StationName = "LabMonitor-01",
                               .ObsType = Observation.ObservationType.Initialize, .TagType = 1, .Facility = 101, .ChemArea = 11, .Name = "Old xylene", .FieldName = "", .FieldValue = ""})
-        mHost = CoreStandIn.CoreStandIn.Open(New CoreService(Data), PointEndpointAtFreePort())
+        mHost = CoreStandIn.CoreStandIn.Open(New CoreService(Data), TestSupport.PointEndpointsAtFreePort())
 
         Dim tags As String = IO.Path.Combine(Folder, "tags.txt")
         IO.File.WriteAllText(tags, "300833B2DDD9014000000001 E28011302001000012340001 -52" & vbLf)
@@ -69,40 +66,12 @@ Public NotInheritable Class ProgramFixture
         ' The one instance ControlApp shows and DataManager reads.
         Main = RenroNex.Selrozo.LabMonitor.My.MyProject.Forms.frmMain
         Main.Show()
-        Assert.True(WaitFor(Function() Main.ds_Assets IsNot Nothing AndAlso Main.ds_Assets.AssetMaster.Count = 2, 60000), "the area's assets did not load")
-        WaitFor(Function() False, 500)
+        Assert.True(TestSupport.WaitFor(Function() Main.ds_Assets IsNot Nothing AndAlso Main.ds_Assets.AssetMaster.Count = 2, 60000), "the area's assets did not load")
+        TestSupport.WaitFor(Function() False, 500)
     End Sub
 
     Public Shared Function Hash(ByVal Password As String) As String
         Return Convert.ToBase64String(System.Security.Cryptography.SHA256.Create().ComputeHash(Text.Encoding.UTF8.GetBytes(Password)))
-    End Function
-
-    ''' <summary>
-    ''' Pumps the window's messages until Condition holds or the time is up.
-    ''' </summary>
-    Public Shared Function WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Timeout_ms As Integer = 15000) As Boolean
-        Dim sw As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew
-        While Not Condition()
-            If sw.ElapsedMilliseconds > Timeout_ms Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Return True
-    End Function
-
-    ''' <summary>
-    ''' The client section is changed where the configuration system keeps it (Mono reads the file
-    ''' once).
-    ''' </summary>
-    Private Shared Function PointEndpointAtFreePort() As Integer
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-        For Each ep As ChannelEndpointElement In CType(ConfigurationManager.GetSection("system.serviceModel/client"), ClientSection).Endpoints
-            ep.Address = New UriBuilder(ep.Address) With {.Port = port}.Uri
-        Next
-        Return port
     End Function
 
     ''' <summary>

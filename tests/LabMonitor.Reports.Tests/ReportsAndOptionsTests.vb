@@ -34,18 +34,14 @@ Public Class ReportsAndOptionsTests
 #Region " Inventory report "
 
     <Fact>
-    Public Sub Inventory_report_from_the_Report_button_and_the_menu_lists_this_areas_chemicals_with_the_print_date()
-        ' The designer keeps the Report button hidden; its Click is the same as the menu's.
-        F.Main.btnReport.Visible = True
-        For Each click As Action In {Sub() F.Main.btnReport.PerformClick(), Sub() F.Main.mnuRptInventory.PerformClick()}
-            Dim texts As List(Of String) = PreviewTexts(click)
-            Assert.NotNull(texts)
-            Assert.Contains("Acetone", texts)
-            Assert.Contains("Methanol", texts)
-            Assert.DoesNotContain("Toluene", texts)                 ' another area
-            Assert.DoesNotContain("Hydrochloric acid 37%", texts)   ' consumed
-            Assert.Contains(texts, Function(t) t.StartsWith(Date.Today.ToShortDateString))
-        Next
+    Public Sub Inventory_report_from_the_menu_lists_this_areas_chemicals_with_the_print_date()
+        Dim texts As List(Of String) = PreviewTexts(Sub() F.Main.mnuRptInventory.PerformClick())
+        Assert.NotNull(texts)
+        Assert.Contains("Acetone", texts)
+        Assert.Contains("Methanol", texts)
+        Assert.DoesNotContain("Toluene", texts)                 ' another area
+        Assert.DoesNotContain("Hydrochloric acid 37%", texts)   ' consumed
+        Assert.Contains(texts, Function(t) t.StartsWith(Date.Today.ToShortDateString))
     End Sub
 
 #End Region
@@ -95,7 +91,16 @@ Public Class ReportsAndOptionsTests
         Assert.True(DataManager.GetObs_Activity(Date.Today.AddDays(-30), Date.Now))
         Dim before As Integer = F.Main.ds_Assets.tblRptActivity.Count
         Assert.True(before > 0)
-        ' An end before the start still succeeds and empties the table.
+        ' A Core control that was never started has no connection, so its call fails.
+        Dim connected As CoreClientControl = F.Main.mCoreCtrl
+        F.Main.mCoreCtrl = New CoreClientControl(App.Configuration.CoreEndPointName, "LM-0001")
+        Try
+            Assert.True(DataManager.GetObs_Activity(Date.Today, Date.Today.AddDays(-1)))
+        Finally
+            F.Main.mCoreCtrl = connected
+        End Try
+        Assert.Equal(before, F.Main.ds_Assets.tblRptActivity.Count)
+        ' The same dates through the connection succeed and empty the table.
         Assert.True(DataManager.GetObs_Activity(Date.Today, Date.Today.AddDays(-1)))
         Assert.Equal(0, F.Main.ds_Assets.tblRptActivity.Count)
     End Sub

@@ -1,7 +1,5 @@
-Imports System.Configuration
 Imports System.Reflection
 Imports System.ServiceModel
-Imports System.ServiceModel.Configuration
 Imports CoreStandIn
 Imports ReaderStandIn
 
@@ -35,9 +33,11 @@ Public NotInheritable Class Station
 
     Public Sub New(ParamArray Tags() As String)
         File.WriteAllLines(TagFile, Tags)
-        If s_Port = 0 Then s_Port = PointEndpointsAtFreePort()
-        Dim store As String = Path.Combine(CoreClientControl.GetCommonAppDataPath(), "TagStore")
-        If Directory.Exists(store) Then Directory.Delete(store, True)
+        If s_Port = 0 Then
+            ' The Core client's disk store would hand earlier runs' observations to this service.
+            TestSupport.KeepAsFound(Path.Combine(CoreClientControl.GetCommonAppDataPath(), "TagStore"), Path.Combine(CommonDataFolder(), "Configuration.xml"))
+            s_Port = TestSupport.PointEndpointsAtFreePort()
+        End If
 
         Core = New CoreData(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CoreSeed.txt"))
         Core.Stations.Add(New CoreData.Station With {.Name = "LabMonitor-T6", .StationType = "LabMonitor", .Status = New StationStatus,
@@ -55,7 +55,7 @@ Public NotInheritable Class Station
         m_DialogTimer.Start()
         Form = New frmMain
         Form.Show()
-        Assert.True(WaitFor(Function() CBool(Field("mCoreAuthenticated")) AndAlso Mode = "Ready", 60000), "the window did not reach Ready: " & Mode)
+        Assert.True(TestSupport.WaitFor(Function() CBool(Field("mCoreAuthenticated")) AndAlso Mode = "Ready", 60000), "the window did not reach Ready: " & Mode)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -140,19 +140,6 @@ Public NotInheritable Class Station
         Return ds.AssetMaster.Select(Function(r) r.RFIDEPC).ToList
     End Function
 
-    ''' <summary>
-    ''' Pumps the window's messages until Condition holds.
-    ''' </summary>
-    Public Shared Function WaitFor(ByVal Condition As Func(Of Boolean), Optional ByVal Timeout_ms As Integer = 20000) As Boolean
-        Dim sw As Stopwatch = Stopwatch.StartNew
-        While Not Condition()
-            If sw.ElapsedMilliseconds > Timeout_ms Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Return True
-    End Function
-
     Private Sub m_DialogTimer_Tick(sender As Object, e As EventArgs) Handles m_DialogTimer.Tick
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             If f Is Form OrElse Not f.Modal Then Continue For
@@ -214,18 +201,6 @@ Public NotInheritable Class Station
 
     Public Function TagLines() As String()
         Return File.ReadAllLines(TagFile)
-    End Function
-
-    Private Shared Function PointEndpointsAtFreePort() As Integer
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-        Dim client As ClientSection = CType(ConfigurationManager.GetSection("system.serviceModel/client"), ClientSection)
-        For Each ep As ChannelEndpointElement In client.Endpoints
-            ep.Address = New UriBuilder(ep.Address) With {.Port = port}.Uri
-        Next
-        Return port
     End Function
 
 #End Region

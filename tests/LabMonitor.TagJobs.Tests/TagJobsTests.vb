@@ -13,7 +13,7 @@ Public Class TagJobsTests
     ''' </summary>
     Private Shared Sub ReadTag(ByVal s As Station, ParamArray Modes() As String)
         s.Click("btnReadTag1")
-        Assert.True(Station.WaitFor(Function() Modes.Contains(s.Mode)), "mode after read: " & s.Mode)
+        Assert.True(TestSupport.WaitFor(Function() Modes.Contains(s.Mode)), "mode after read: " & s.Mode)
     End Sub
 
     <Fact>
@@ -38,8 +38,8 @@ Public Class TagJobsTests
             s.Ctl(Of TextBox)("txtSpl_Inst").Text = "Keep cool"
 
             s.Click("btnWrite")
-            Assert.True(Station.WaitFor(Function() s.Observations.Any), "no observation logged; mode " & s.Mode & ", " & s.Message)
-            Assert.True(Station.WaitFor(Function() s.Mode = "Ready"))
+            Assert.True(TestSupport.WaitFor(Function() s.Observations.Any), "no observation logged; mode " & s.Mode & ", " & s.Message)
+            Assert.True(TestSupport.WaitFor(Function() s.Mode = "Ready"))
             Dim obs As Observation = s.Observations.Single
             Assert.Equal(Observation.ObservationType.TagPrint, obs.ObsType)
             Dim written As LabTrk128 = LabTrk128.TryConvertTagHexToLabTrk128(obs.EPCData)
@@ -63,7 +63,7 @@ Public Class TagJobsTests
             Assert.Equal("Acetone", s.Ctl(Of TextBox)("txtName").Text)
             Assert.Equal(known.GetHexStringFull, s.Ctl(Of TextBox)("txtRFID_EPC").Text)
             ' The read ends with its result: the record stays open past the read's 5 s timeout.
-            Station.WaitFor(Function() False, 6000)
+            TestSupport.WaitFor(Function() False, 6000)
             Assert.Equal("EditRecord", s.Mode)
             s.Click("btnCancel")
 
@@ -73,11 +73,11 @@ Public Class TagJobsTests
 
             File.WriteAllLines(s.TagFile, {BlankTag})
             s.Click("btnReadTag1")
-            Assert.True(Station.WaitFor(Function() s.Message.StartsWith("Tag is invalid") OrElse s.Mode = "Ready"))
+            Assert.True(TestSupport.WaitFor(Function() s.Message.StartsWith("Tag is invalid") OrElse s.Mode = "Ready"))
 
             File.WriteAllLines(s.TagFile, {BlankTag, Station.TagLine(known, TID1)})
             ReadTag(s, "FoundMultipleTags")
-            Station.WaitFor(Function() False, 6000)
+            TestSupport.WaitFor(Function() False, 6000)
             Assert.Single(s.Dialogs, Function(d) d.Contains("More than 1 tag was found"))
         End Using
     End Sub
@@ -116,7 +116,7 @@ Public Class TagJobsTests
             ReadTag(s, "EditRecord")
 
             s.Click("btnKillTag")
-            Assert.True(Station.WaitFor(Function() s.Observations.Any), "no observation; mode " & s.Mode & ", " & s.Message)
+            Assert.True(TestSupport.WaitFor(Function() s.Observations.Any), "no observation; mode " & s.Mode & ", " & s.Message)
             Assert.Contains(s.Dialogs, Function(d) d.Contains("Press OK to KILL this tag"))
             Dim obs As Observation = s.Observations.Single
             Assert.Equal(Observation.ObservationType.TagDelete, obs.ObsType)
@@ -143,7 +143,7 @@ Public Class TagJobsTests
 
             s.PasswordEntry = Station.RemovalPassword
             s.Ctl(Of Button)("btnRmvFrmChmArea").PerformClick()
-            Assert.True(Station.WaitFor(Function() s.Observations.Any))
+            Assert.True(TestSupport.WaitFor(Function() s.Observations.Any))
             Dim obs As Observation = s.Observations.Single
             Assert.Equal(Observation.ObservationType.ItemDelete, obs.ObsType)
             Assert.Equal("Consumed", obs.Status)
@@ -168,7 +168,7 @@ Public Class TagJobsTests
             Dim target As Integer = areas.tblChemArea.Rows.IndexOf(areas.tblChemArea.First(Function(r) r.ChemAreaId = 12))
             s.Ctl(Of DevExpress.XtraGrid.GridControl)("gcChemAreas").MainView.FocusedRowHandle = target
             s.Click("btnAssgnNewChemAreaOK")
-            Assert.True(Station.WaitFor(Function() s.Observations.Any))
+            Assert.True(TestSupport.WaitFor(Function() s.Observations.Any))
             Dim obs As Observation = s.Observations.Single
             Assert.Equal(Observation.ObservationType.ItemMove, obs.ObsType)
             Assert.Equal(11, obs.FromChemArea)
@@ -198,7 +198,7 @@ Public Class TagJobRulesTests
             s.Ctl(Of TextBox)("txtSpheraId").Text = "5003"
             s.Click("btnSearchSphera")
             s.Click("btnWrite")
-            Assert.True(Station.WaitFor(Function() s.Message = "Tag already written."))
+            Assert.True(TestSupport.WaitFor(Function() s.Message = "Tag already written."))
             Assert.Contains(s.Dialogs, Function(d) d.Contains("already been tagged"))
             Assert.Equal(line, s.TagLines.Single)
             Assert.Empty(s.Observations)
@@ -234,7 +234,7 @@ Public Class TagJobRulesTests
             s.SetMode("VerifyingTag")
             s.TagsRead(written)
             Assert.Equal("Ready", s.Mode)
-            Assert.True(Station.WaitFor(Function() s.Observations.Any))
+            Assert.True(TestSupport.WaitFor(Function() s.Observations.Any))
             Dim obs As Observation = s.Observations.Single
             Assert.Equal(Observation.ObservationType.TagPrint, obs.ObsType)
             Assert.Equal(written.GetHexStringFull, obs.EPCData)
@@ -273,7 +273,7 @@ Public Class TagJobRulesTests
             s.AddAsset(known, 5001)
             s.Click("btnMainRefresh")
             s.Click("btnReadTag1")
-            Assert.True(Station.WaitFor(Function() s.Mode = "EditRecord"))
+            Assert.True(TestSupport.WaitFor(Function() s.Mode = "EditRecord"))
 
             s.Click("btnSplInst")
             Assert.True(s.Ctl(Of Panel)("pnlSpl_Inst").Visible)

@@ -1,6 +1,4 @@
-Imports System.Configuration
 Imports System.Reflection
-Imports System.ServiceModel.Configuration
 Imports CoreStandIn
 Imports ReaderStandIn
 
@@ -25,34 +23,6 @@ Public Class StartTests
     Private Shared ReadOnly UNREADABLE As String = String.Format(CONFIG_XML, "COM1", "North")
 
 #Region " Helpers "
-
-    ''' <summary>
-    ''' Pumps the window's messages until Condition holds or the time is up.
-    ''' </summary>
-    Private Shared Function WaitFor(ByVal Condition As Func(Of Boolean), ByVal Timeout_ms As Integer) As Boolean
-        Dim sw As Stopwatch = Stopwatch.StartNew
-        While Not Condition()
-            If sw.ElapsedMilliseconds > Timeout_ms Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        End While
-        Return True
-    End Function
-
-    ''' <summary>
-    ''' Points the program's Core endpoint at a free port where the configuration system keeps it
-    ''' (Mono reads the file once).
-    ''' </summary>
-    Private Shared Function PointEndpointAtFreePort() As Integer
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
-        l.Stop()
-        For Each ep As ChannelEndpointElement In CType(ConfigurationManager.GetSection("system.serviceModel/client"), ClientSection).Endpoints
-            ep.Address = New UriBuilder(ep.Address) With {.Port = port}.Uri
-        Next
-        Return port
-    End Function
 
     Private Shared Function NewAsset(ByVal EPC As String, ByVal Name As String, ByVal ChemArea As UInteger, ByVal Status As String) As AssetMaster
         Return New AssetMaster With {.RecordId = CLng("&H" & EPC.Substring(EPC.Length - 2)), .RFIDEPC = EPC, .Name = Name, .SpheraID = 5001, .Facility = 101UI, .ChemArea = ChemArea, .Status = Status,
@@ -87,13 +57,12 @@ Public Class StartTests
         Dim folder As String = Path.Combine(Path.GetTempPath(), "LabMonitor.Tests." & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(folder)
         ' The Core client's disk store would hand earlier runs' observations to this service.
-        Dim store As String = Path.Combine(CommonDataFolder(), "TagStore")
-        If Directory.Exists(store) Then Directory.Delete(store, True)
+        TestSupport.KeepAsFound(Path.Combine(CoreClientControl.GetCommonAppDataPath(), "TagStore"))
 
         Dim data As New CoreData(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "CoreSeed.txt"))
         data.Assets.AddRange({NewAsset("3034257BF7194E4000000001", "Acetone", 11, "Active"), NewAsset("3034257BF7194E4000000002", "Methanol", 11, "Active"),
                               NewAsset("3034257BF7194E4000000003", "Toluene", 11, "Consumed"), NewAsset("3034257BF7194E4000000004", "Ethanol", 12, "Active")})
-        Dim host As ServiceModel.ServiceHost = CoreStandIn.CoreStandIn.Open(New CoreService(data), PointEndpointAtFreePort())
+        Dim host As ServiceModel.ServiceHost = CoreStandIn.CoreStandIn.Open(New CoreService(data), TestSupport.PointEndpointsAtFreePort())
         File.WriteAllText(Path.Combine(folder, "tags.txt"), "")
         Dim reader As New PtyLink(New MercuryReader(New TagField(Path.Combine(folder, "tags.txt")), SERIAL, 115200, 25), Path.Combine(folder, "reader"))
         Try
@@ -102,7 +71,7 @@ Public Class StartTests
                     Dim main As frmMain = RenroNex.Selrozo.LabMonitor.My.MyProject.Forms.frmMain
                     main.Show()
                     Dim rfid As Object = GetType(frmMain).GetField("mRFID", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(main)
-                    Assert.True(WaitFor(Function() main.mCoreAuthenticated AndAlso main.ds_Assets.AssetMaster.Count > 0, 60000), "the Core did not authenticate or no asset loaded")
+                    Assert.True(TestSupport.WaitFor(Function() main.mCoreAuthenticated AndAlso main.ds_Assets.AssetMaster.Count > 0, 60000), "the Core did not authenticate or no asset loaded")
                     Assert.True(rfid.IsConnected)
                     Assert.True(main.mCoreCtrl.IsConnected)
                     Assert.Equal({"3034257BF7194E4000000001", "3034257BF7194E4000000002"}, main.ds_Assets.AssetMaster.Select(Function(r) r.RFIDEPC).OrderBy(Function(e) e))
