@@ -63,6 +63,7 @@ Module DataManager
                         My.Forms.frmMain.ds_Assets.tblReport.AcceptChanges()
                     End If
                 Next
+                rc = True
             End If
         End If
         Return rc
