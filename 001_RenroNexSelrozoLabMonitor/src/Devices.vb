@@ -156,15 +156,16 @@ Public Class Devices
 
             ' The existence check comes first so that a missing file is reported as nothing to do
             ' rather than as an error.
+            Dim fileFound As Boolean = False
             If DeleteFile_HH Then
-                DeleteFile_HH = mDevice.FileExists(hxFileName)
+                fileFound = mDevice.FileExists(hxFileName)
             End If
 
-            If DeleteFile_HH Then
+            If fileFound Then
                 mDevice.DeleteFile(hxFileName)
                 DeleteFile_HH = True
                 Msg = "Lab Monitor File Deleted From Handheld"
-            Else
+            ElseIf DeleteFile_HH Then
                 DeleteFile_HH = True
                 Msg = "File Does Not Exist, Nothing To do"
             End If
