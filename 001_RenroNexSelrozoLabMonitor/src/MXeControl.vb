@@ -671,11 +671,9 @@ ProcessWaitHandles:
 
                 Case CtrlEventId.TagWritten
                     Call Me.StopWriteTag()
-                    RaiseEvent WriteDataResponse(Me, True, TryCast(CtrlEvt.Data, EPCEncoding), Nothing)
 
                 Case CtrlEventId.TagWriteFailed
                     Call Me.StopWriteTag()
-                    RaiseEvent WriteDataResponse(Me, False, Nothing, TryCast(CtrlEvt.Data, String))
 
                 Case CtrlEventId.WriteTagStop, CtrlEventId.ReWriteTagStop
                     mProcessTimeOutTimer.Change(-1, -1)
@@ -1072,6 +1070,7 @@ ProcessWaitHandles:
                 AppLogger.LogMsg(LogLevel.Warning, "Expected to verify saved TID - {0}, but got - {1}", Me.mTagTIDToWrite, currTag.TagDataHexString)
                 FailedMsg = "Unexpected TID read from tag - " + Me.mTagTIDToWrite + ", Verified TID - " + currTag.TagDataHexString
                 Call Me.RaiseWriteDataResponse(False, currTag, FailedMsg)
+                Return False
             End If
 
             'Configure the new tag data to write into memory
@@ -1089,6 +1088,7 @@ ProcessWaitHandles:
 
             If Not Status Then
                 FailedMsg = "Couldn't perform bank write operation"
+                Call Me.RaiseWriteDataResponse(False, currTag, FailedMsg)
                 Return False
             End If
 
@@ -1097,7 +1097,9 @@ ProcessWaitHandles:
             Return True
 
         Catch ex As Exception
+            AppLogger.LogMsg(LogLevel.Exception, "Writing tag: {0}", ex.Message)
             FailedMsg = "Couldn't perform bank write operation"
+            Call Me.RaiseWriteDataResponse(False, Nothing, FailedMsg)
             Return False
         End Try
 
