@@ -65,7 +65,7 @@ Module Security
     End Function
     Function EncryptStringHMACRIPEMD160(ByVal PlainTextString As String, ByVal Salt As String) As String
         Dim ByteSourceText As Byte() = System.Text.Encoding.UTF8.GetBytes(PlainTextString)
-        Dim HMACRIPEMD160Managed As New System.Security.Cryptography.HMACSHA1(System.Text.Encoding.UTF8.GetBytes(Salt))
+        Dim HMACRIPEMD160Managed As New System.Security.Cryptography.HMACRIPEMD160(System.Text.Encoding.UTF8.GetBytes(Salt))
         Dim ByteHash As Byte() = HMACRIPEMD160Managed.ComputeHash(ByteSourceText)
         Return Convert.ToBase64String(ByteHash)
     End Function
