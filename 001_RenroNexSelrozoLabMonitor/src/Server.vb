@@ -219,7 +219,7 @@ Public Class Server
                     success = True
                     PIMstr = tmpPIMstr
                 End If
-                success = True
+                success = (RowCount = 1)
             Catch ex As Exception
                 LogMsg(1, "SelectQry: {0}", ex.Message & vbNewLine & ex.ToString)
             End Try
@@ -276,7 +276,7 @@ Public Class Server
             conn.Dispose()
             GC.Collect()
             GC.WaitForPendingFinalizers()
-            success = True
+            success = (PIList.PhysInvDetailList Is PIDtlList)
         End Using
         Return success
     End Function
