@@ -275,6 +275,8 @@ Partial Public Class frmMain
             ' Any existing control is shut down before the new one is made. The 500 ms pause comes
             ' between that shutdown and the new connection.
             If mCoreCtrl IsNot Nothing Then
+                RemoveHandler mCoreCtrl.ConnectionStatusChanged, AddressOf CoreConnStatusChanged
+                RemoveHandler mCoreCtrl.AuthenticationChanged, AddressOf CoreAuthStateChanged
                 mCoreCtrl.Shutdown()
                 System.Threading.Thread.Sleep(500)
                 mCoreCtrl = Nothing
@@ -297,6 +299,7 @@ Partial Public Class frmMain
             AppLogger.LogMsg(LogLevel.ERR, "Exception during CoreClientControl.Start, LabMonitor will be terminated.\n{0}", ex.Message + ex.ToString)
             BigMessageBox.Show("Exception during CoreClientControl.Start, LabMonitor will be terminated." + ex.Message,
                  "Ending LabTrak Lab Monitor", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, CType(0, MessageBoxOptions))
+            System.Windows.Forms.Application.Exit()
         End Try
     End Sub
 
