@@ -161,7 +161,7 @@ Partial Class frmPhysInvMain
         '
         'colInventoryDate
         '
-        Me.colInventoryDate.DisplayFormat.FormatString = "F2"
+        Me.colInventoryDate.DisplayFormat.FormatString = "d"
         Me.colInventoryDate.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
         Me.colInventoryDate.FieldName = "InventoryDate"
         Me.colInventoryDate.Name = "colInventoryDate"
@@ -216,7 +216,7 @@ Partial Class frmPhysInvMain
         '
         'colDateUpLoad
         '
-        Me.colDateUpLoad.DisplayFormat.FormatString = "F2"
+        Me.colDateUpLoad.DisplayFormat.FormatString = "G"
         Me.colDateUpLoad.DisplayFormat.FormatType = DevExpress.Utils.FormatType.DateTime
         Me.colDateUpLoad.FieldName = "DateUpLoad"
         Me.colDateUpLoad.Name = "colDateUpLoad"
