@@ -272,10 +272,10 @@ Public Class frmPhysInvMain
 
                 ' Get all assets from the server for this chem area
                 mAssetStartTime = Date.Now
-                mReturnVal = mCoreCtrl.AssetMaster_GetByFacilityChemArea(App.Configuration.FacilityId, App.Configuration.ChemAreaId, mAssetRsp)
+                Dim mCallOK As Boolean = mCoreCtrl.AssetMaster_GetByFacilityChemArea(App.Configuration.FacilityId, App.Configuration.ChemAreaId, mAssetRsp)
                 ' An empty or failed server answer returns False and leaves the detail table from
                 ' any earlier run untouched.
-                If mReturnVal = True AndAlso
+                If mCallOK = True AndAlso
                     Not mAssetRsp Is Nothing AndAlso
                     mAssetRsp.IsError = False AndAlso
                     Not mAssetRsp.AssetList Is Nothing AndAlso
@@ -413,14 +413,17 @@ Public Class frmPhysInvMain
                             BigMessageBox.Show("Core PhysInvDetl_Insert returned with error: " & mCoreResponse.ErrMsg, "Info", MessageBoxButtons.OK)
                             ' The first rejected row stops the loop, and the rows after it are not
                             ' sent.
+                            mReturnVal = False
                             Exit For
                         End If
                     Else
                         BigMessageBox.Show("Core PhysInvDetl_Insert returned no CoreResponse", "Error", MessageBoxButtons.OK)
+                        mReturnVal = False
                         Exit For
                     End If
                 Else
                     BigMessageBox.Show("Core PhysInvDetl_Insert returned with no success", "Error", MessageBoxButtons.OK)
+                    mReturnVal = False
                     Exit For
                 End If
 
@@ -775,8 +778,7 @@ Public Class frmPhysInvMain
                     mPhysInvMstr.PhysInvMstr = mPhysInvMstrSQLite
 
                     If mSvrDB.ReadDetl(mPhysInvDetlSQLite) = True Then
-                        ' An empty detail list only shows a message, and the method goes on to the
-                        ' server steps.
+                        ' An empty detail list shows a message and stops the upload.
                         If mPhysInvDetlSQLite.IsError = False AndAlso
                             Not mPhysInvDetlSQLite.PhysInvDetailList Is Nothing AndAlso
                             mPhysInvDetlSQLite.PhysInvDetailList.Count > 0 Then
@@ -784,15 +786,19 @@ Public Class frmPhysInvMain
                             mPhysInvMstr.PhysInvDtl = mPhysInvDetlSQLite.PhysInvDetailList
                         Else
                             BigMessageBox.Show("PhysInvDetails returned Empty", "Info", MessageBoxButtons.OK)
+                            Exit Sub
                         End If
                     Else
                         BigMessageBox.Show("No Phys Inv Details returned", "Info", MessageBoxButtons.OK)
+                        Exit Sub
                     End If
                 Else
                     BigMessageBox.Show("No Phys Inv Master returned", "Info", MessageBoxButtons.OK)
+                    Exit Sub
                 End If
             Else
                 BigMessageBox.Show("No PhysInv Read", "Info", MessageBoxButtons.OK)
+                Exit Sub
             End If
 
             ' We have the file contents. We need to first get the master from the server.
@@ -820,6 +826,7 @@ Public Class frmPhysInvMain
                 End If
             Else
                 BigMessageBox.Show("Problem 1- no server returned PhysInvMstr record", "Error", MessageBoxButtons.OK)
+                Exit Sub
             End If
 
             ' Now with the Master so we can update it laster we will process the details.

@@ -82,6 +82,32 @@ Public Class PhysInvWindowTests
     End Sub
 
     ''' <summary>
+    ''' An area with no assets on the Core gets no count, and the lines of an earlier count are
+    ''' not sent again under a new one.
+    ''' </summary>
+    <Fact>
+    Public Sub New_inventory_of_an_area_without_assets_writes_no_count()
+        H.Reset(Docked:=True)
+        AddAreaAssets()
+        H.Run(Sub()
+                  Using w As frmPhysInvMain = H.OpenWindow
+                      Harness.Click(w, "btnNewInventory")
+                      Assert.True(TestSupport.WaitFor(Function() H.Messages.Count > 0))
+                  End Using
+              End Sub)
+        H.Reset(Docked:=True)
+        H.Run(Sub()
+                  Using w As frmPhysInvMain = H.OpenWindow
+                      Harness.Click(w, "btnNewInventory")
+                      Assert.True(TestSupport.WaitFor(Function() H.Messages.Count > 0))
+                      Assert.Equal({"Unable to Bulid Inventory Detail entries"}, H.Messages)
+                      Assert.Empty(H.Inventories)
+                      Assert.False(File.Exists(H.HandheldFile))
+                  End Using
+              End Sub)
+    End Sub
+
+    ''' <summary>
     ''' No handheld docked, or an open count for the area already: nothing is written anywhere.
     ''' </summary>
     <Fact>
