@@ -78,6 +78,7 @@ Public Class CoreClientControl
     ''' non-null and not an error.
     ''' </summary>
     Private m_AuthRsp As CoreAuthResponse
+    Private ReadOnly m_AuthLock As New Object
     ''' <summary>
     ''' Token passed with every service call. It is replaced on each authentication and cleared
     ''' by ResetClient.
@@ -843,6 +844,9 @@ Public Class CoreClientControl
                 If reply.ErrCode = ErrorCode.NotAuthorized AndAlso DoAuthenticate() Then
                     reply = cc.TableMaster_Insert(m_AuthToken, TblMstr)
                 End If
+                ' Abort releases this per-call channel. Closing it stalls the shared client's
+                ' next call on Mono, as both use the same instance context.
+                cc.Abort()
             Else
                 reply = New CoreResponse(ErrorCode.NotAuthorized, "Not Authorized")
             End If
@@ -866,6 +870,7 @@ Public Class CoreClientControl
                 If reply.ErrCode = ErrorCode.NotAuthorized AndAlso DoAuthenticate() Then
                     reply = cc.TableMaster_Update(m_AuthToken, TblMstr)
                 End If
+                cc.Abort()
             Else
                 reply = New CoreResponse(ErrorCode.NotAuthorized, "Not Authorized")
             End If
@@ -889,6 +894,7 @@ Public Class CoreClientControl
                 If reply.ErrCode = ErrorCode.NotAuthorized AndAlso DoAuthenticate() Then
                     reply = cc.TableMaster_GetByRecordId(m_AuthToken, RecordId)
                 End If
+                cc.Abort()
             Else
                 reply = New CoreTableMasterResponse(ErrorCode.NotAuthorized, "Not Authorized")
             End If
@@ -914,6 +920,7 @@ Public Class CoreClientControl
                 If (reply.ErrCode = ErrorCode.NotAuthorized AndAlso DoAuthenticate()) Then
                     reply = cc.TableMaster_GetByTableName(m_AuthToken, TableName)
                 End If
+                cc.Abort()
             Else
                 reply = New CoreTableMasterResponse(ErrorCode.NotAuthorized, "Not Authorized")
             End If
@@ -937,6 +944,7 @@ Public Class CoreClientControl
                 If reply.ErrCode = ErrorCode.NotAuthorized AndAlso DoAuthenticate() Then
                     reply = cc.TableMaster_GetAll(m_AuthToken)
                 End If
+                cc.Abort()
             Else
                 reply = New CoreTableMasterResponse(ErrorCode.NotAuthorized, "Not Authorized")
             End If
@@ -1343,7 +1351,7 @@ Public Class CoreClientControl
     End Function
 
     Private Function IsAuthorized() As Boolean
-        SyncLock m_AuthRsp
+        SyncLock m_AuthLock
             Return (Not m_AuthRsp Is Nothing AndAlso Not m_AuthRsp.IsError())
         End SyncLock
     End Function
@@ -1400,10 +1408,9 @@ Public Class CoreClientControl
         Dim RetVal As Boolean = False
 
         Try
-            Dim auth As ErrorCode = m_AuthRsp.ErrCode
-            m_AuthRsp = New CoreAuthResponse(ErrorCode.Unknown, "")
-
-            SyncLock m_AuthRsp
+            SyncLock m_AuthLock
+                Dim auth As ErrorCode = m_AuthRsp.ErrCode
+                m_AuthRsp = New CoreAuthResponse(ErrorCode.Unknown, "")
                 AppLogger.LogMsg(LogLevel.DBG, "Attempting to authenticate with {0}:{1}", m_CoreClient.Endpoint.Address.ToString(), m_AppID)
                 m_AuthRsp = m_CoreClient.AuthenticateStation(m_AppID)
                 RetVal = Not (m_AuthRsp.IsError)
@@ -1429,9 +1436,11 @@ Public Class CoreClientControl
     ''' </summary>
     Private Sub PostStationStatus()
         Try
-            If Me.IsAuthorized AndAlso (m_CoreClient.SetStationStatus(m_AuthToken, m_StationStatus).ErrCode = ErrorCode.NotAuthorized) AndAlso DoAuthenticate() Then
-                m_CoreClient.SetStationStatus(m_AuthToken, m_StationStatus)
-            End If
+            SyncLock m_CoreClient
+                If Me.IsAuthorized AndAlso (m_CoreClient.SetStationStatus(m_AuthToken, m_StationStatus).ErrCode = ErrorCode.NotAuthorized) AndAlso DoAuthenticate() Then
+                    m_CoreClient.SetStationStatus(m_AuthToken, m_StationStatus)
+                End If
+            End SyncLock
         Catch ex As Exception
             AppLogger.LogMsg(LogLevel.ERR, "Could not post Station Status info.")
             m_ReConnect.Set()
