@@ -237,10 +237,11 @@ Friend Class TagObservationStore
                 pList = New List(Of String)
                 ' Only BASE TABLE rows are listed, so views are never taken for existing
                 ' tables.
-                Dim vReader As IDataReader = ExecuteQuery("SELECT table_name FROM [INFORMATION_SCHEMA].[TABLES] WHERE TABLE_TYPE = 'BASE TABLE'")
-                While vReader.Read()
-                    pList.Add(SqlConnectionManager.GetStringValue(vReader("table_name"), "", True))
-                End While
+                Using vReader As IDataReader = ExecuteQuery("SELECT table_name FROM [INFORMATION_SCHEMA].[TABLES] WHERE TABLE_TYPE = 'BASE TABLE'")
+                    While vReader.Read()
+                        pList.Add(SqlConnectionManager.GetStringValue(vReader("table_name"), "", True))
+                    End While
+                End Using
                 Return True
             Catch ex As Exception
                 AppLogger.LogMsg(LogLevel.Error, "Failed to enumerate database tables: {0}", ex)
