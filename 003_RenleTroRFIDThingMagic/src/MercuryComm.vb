@@ -322,9 +322,9 @@ Public Class MercuryComm : Implements IDisposable
         GetReadTxPower(Nothing, mMaxTxPower_cdBm, mMinTxPower_cdBm)
         GetSerialNumber(mReaderSerialNumber)
         ' This reads mReaderInformation, which only GetBootLoaderVersion fills in. If that
-        ' query got no valid reply, this line throws. The listed family codes choose the
+        ' query got no valid reply, the family check is skipped. The listed family codes choose the
         ' antenna frame layout used by the Set*AntennaPort methods.
-        If mReaderInformation.HardwareFamily = 24 OrElse mReaderInformation.HardwareFamily = 25 OrElse mReaderInformation.HardwareFamily = 32 OrElse mReaderInformation.HardwareFamily = 48 OrElse mReaderInformation.HardwareFamily = 1 Then
+        If mReaderInformation IsNot Nothing AndAlso (mReaderInformation.HardwareFamily = 24 OrElse mReaderInformation.HardwareFamily = 25 OrElse mReaderInformation.HardwareFamily = 32 OrElse mReaderInformation.HardwareFamily = 48 OrElse mReaderInformation.HardwareFamily = 1) Then
             isM6eFamily = True
         End If
 ' mConnectionStatus is rewritten by every RxRsp. The value returned therefore reflects the last
@@ -975,6 +975,10 @@ exitEarly:
                             OneTagInfo.TagData = ReadData.ReadUInt16Array(tempLengtWords)
                         End If
 
+                        If (Flags And MetaDataFlags.GPIO) = MetaDataFlags.GPIO Then
+                            ReadData.ReadByte()
+                        End If
+
                         'Read EPC Data
                         Dim tempEPCLength As UInt16 = ReadData.ReadUInt16()
                         Dim tempEPCControlWord As UInt16 = ReadData.ReadUInt16()
@@ -1375,10 +1379,10 @@ exitEarly:
         End If
 
         ' A region change alters the power limits, so they are fetched again. The result is
-        ' True only if both commands succeed. mCurrentRegion is not updated, so a region that
-        ' was UNSPEC at connect keeps the hardware-version table in MinTxPower_dBm and
-        ' MaxTxPower_dBm in use.
+        ' True only if both commands succeed. mCurrentRegion is updated on success, so
+        ' MinTxPower_dBm and MaxTxPower_dBm report the new region's limits.
         If SetCurrentRegion = True Then
+            mCurrentRegion = Region
             ' Update the power limits for the new region
             SetCurrentRegion = GetReadTxPower(Nothing, mMaxTxPower_cdBm, mMinTxPower_cdBm)
         End If

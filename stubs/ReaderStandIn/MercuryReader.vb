@@ -463,14 +463,15 @@ Public Class MercuryReader
     ''' <summary>
     ''' Without data: read and write index of the buffer. With metadata flags: as many buffered
     ''' tags as fit in one frame, each with the asked metadata (read count, RSSI, antenna,
-    ''' frequency, time stamp, phase, protocol, read data), then EPC length in bits, PC, EPC, CRC.
+    ''' frequency, time stamp, phase, protocol, read data, GPIO levels), then EPC length in bits,
+    ''' PC, EPC, CRC.
     ''' </summary>
     Private Function TagBuffer(ByVal r As Request, ByVal Reply As Reply) As UShort
         If r.Remaining = 0 Then
             Reply.U16(CUShort(mBufferRead)) : Reply.U16(CUShort(mBuffer.Count))
             Return OK
         End If
-        Dim Flags As UShort = CUShort(r.U16() And &HFF)
+        Dim Flags As UShort = CUShort(r.U16() And &H1FF)
         Dim ReadOptions As Byte = r.U8()
         If mBufferRead >= mBuffer.Count Then Return FAULT_BUFFER_EMPTY
         Dim Tags As New Reply
@@ -489,6 +490,7 @@ Public Class MercuryReader
                 One.U16(CUShort(e.Data.Length * 16))
                 For Each w As UShort In e.Data : One.U16(w) : Next
             End If
+            If (Flags And 256) <> 0 Then One.Add(CByte(0))
             One.U16(CUShort(e.EPCBank.Length * 16))
             For Each w As UShort In e.EPCBank.Skip(1) : One.U16(w) : Next
             One.U16(e.EPCBank(0))
