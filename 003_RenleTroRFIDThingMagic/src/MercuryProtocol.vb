@@ -95,9 +95,9 @@ Partial Public Class MercuryFrame
     Public ReadOnly Property Length As Byte
         Get
             If mStatusAvailable Then
-                Return CByte(RSP_HEADER_SIZE + mData.Length + 2)
+                Return CByte(RSP_HEADER_SIZE + mData.Length)
             Else
-                Return CByte(MSG_HEADER_SIZE + mData.Length + 2)
+                Return CByte(MSG_HEADER_SIZE + mData.Length)
             End If
         End Get
     End Property
@@ -227,8 +227,14 @@ Partial Public Class MercuryFrame
         If DataLen > Reader.Length - Reader.Position - 2L Then Return Nothing
 
         Frame.mData = Reader.ReadBytes(DataLen)
+        Dim CrcEnd As Integer = CInt(Reader.Position)
         ' Moves past the two CRC bytes so that the remainder starts at the next frame.
-        Reader.ReadUInt16()
+        If Reader.ReadUInt16() <> CalcCRC(Data, 1, CrcEnd - 1) Then
+            ' A frame whose CRC does not match is skipped by one byte, and parsing resumes at
+            ' the next delimiter.
+            Data = ArrayEx.GetSubset(Data, 1, Data.Length - 1)
+            Return Parse(Data, IsReply)
+        End If
 
         Dim Remaining As Integer = CInt(Reader.Length - Reader.Position)
         ' When nothing is left this gives an empty array rather than Nothing, which ends the
