@@ -98,7 +98,7 @@ Public Class ReaderInformation
 
     Public ReadOnly Property ApplicationFWVersionString As String
         Get
-            Return Me.ApplicationFWVersion.ToString("D8").Insert(6, ".").Insert(4, ".").Insert(2, ".")
+            Return Me.ApplicationFWVersion.ToString("X8").Insert(6, ".").Insert(4, ".").Insert(2, ".")
         End Get
     End Property
 
@@ -238,7 +238,7 @@ Public Class SelectFilter
         Select Case CByte(Me.SelectOptions) And &H7
             Case 1, 2, 3, 4
                 ' EPC selection is written without an address.
-                If (Me.SelectOptions <> SelectContents.SelectOnEPC) Then
+                If ((CByte(Me.SelectOptions) And &H7) <> CByte(SelectContents.SelectOnEPC)) Then
                     w.Write(Me.SelectAddress)
                 End If
                 ' Extended data takes a two-byte length. Otherwise the length has to fit one
