@@ -284,7 +284,7 @@ Partial Class frmRptActivity
         Me.XrPageInfo1.LocationFloat = New DevExpress.Utils.PointFloat(803.5417!, 10.00001!)
         Me.XrPageInfo1.Name = "XrPageInfo1"
         Me.XrPageInfo1.Padding = New DevExpress.XtraPrinting.PaddingInfo(2, 2, 0, 0, 100.0!)
-        Me.XrPageInfo1.PageInfo = DevExpress.XtraPrinting.PageInfo.Number
+        Me.XrPageInfo1.PageInfo = DevExpress.XtraPrinting.PageInfo.NumberOfTotal
         Me.XrPageInfo1.SizeF = New System.Drawing.SizeF(86.45831!, 23.0!)
         Me.XrPageInfo1.TextFormatString = "Page {0} of {1}"
         '
