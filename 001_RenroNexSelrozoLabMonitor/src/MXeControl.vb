@@ -558,8 +558,8 @@ Public Class MXeControl
 
                     ' The write, kill and poll events are ManualResetEvents. Once set, they wake
                     ' this wait on every pass and their work repeats until something resets them.
-                    ' The value 258 is WaitHandle.WaitTimeout, returned when nothing is signaled
-                    ' within mWakeupInterval.
+                    ' WaitHandle.WaitTimeout is returned when nothing is signaled within
+                    ' mWakeupInterval.
                     Status = WaitHandle.WaitAny(WaitHandles, Me.mWakeupInterval, False)
                     Select Case Status
 
@@ -596,7 +596,7 @@ Public Class MXeControl
                         ' With nothing else to do, the temperature query doubles as a link check.
                         ' If it fails, the reader is disconnected and the next pass reconnects
                         ' through Connect.
-                        Case 258 'WaitHandle.WaitTimeout
+                        Case WaitHandle.WaitTimeout
                             If Not Me.mMercuryComm.GetCurrentTemperature(Me.mTempDegreesC) Then
                                 Me.SetState(CtrlState.Faulted)
                                 Call Me.Disconnect()
@@ -652,9 +652,8 @@ ProcessWaitHandles:
                     mIsIdle = False
                     Me.SetState(CtrlState.ReadingTag)
                 Case CtrlEventId.ReadTagStop
-                    ' Passing -1 for both due time and period equals Timeout.Infinite, which stops
-                    ' the timer.
-                    mProcessTimeOutTimer.Change(-1, -1)
+                    ' Timeout.Infinite for both due time and period stops the timer.
+                    mProcessTimeOutTimer.Change(Timeout.Infinite, Timeout.Infinite)
                     Me.mPollReaderEvent.Reset()
                     Me.SetState(CtrlState.Idle)
                     mIsIdle = True
@@ -676,7 +675,7 @@ ProcessWaitHandles:
                     Call Me.StopWriteTag()
 
                 Case CtrlEventId.WriteTagStop, CtrlEventId.ReWriteTagStop
-                    mProcessTimeOutTimer.Change(-1, -1)
+                    mProcessTimeOutTimer.Change(Timeout.Infinite, Timeout.Infinite)
                     Me.mWriteTagEvent.Reset()
                     ' A zero wait only tests the event. If continuous reading is still on, the
                     ' state goes back to ReadingTag instead of Idle.
@@ -708,7 +707,7 @@ ProcessWaitHandles:
                     RaiseEvent KillTagResponse(Me, Nothing, False, CtrlEvt.Data.ToString)
 
                 Case CtrlEventId.KillTagStop
-                    mProcessTimeOutTimer.Change(-1, -1)
+                    mProcessTimeOutTimer.Change(Timeout.Infinite, Timeout.Infinite)
                     Me.mKillTagEvent.Reset()
                     If Not mPollReaderEvent.WaitOne(0, False) Then
                         mIsIdle = True
@@ -1119,7 +1118,7 @@ ProcessWaitHandles:
                 RaiseEvent WriteDataResponse(Me, status, Nothing, msg)
             End If
             Me.mWriteTagEvent.Reset()
-            mProcessTimeOutTimer.Change(-1, -1)
+            mProcessTimeOutTimer.Change(Timeout.Infinite, Timeout.Infinite)
 
             If status Then
                 Call Me.mEventQueue.Enqueue(New CtrlEvent(CtrlEventId.TagWritten, tag.EPCData))

@@ -1292,9 +1292,9 @@ Public Class CoreClientControl
 
                     End If 'Is Authorized
 
-                    ' 258 is WaitHandle.WaitTimeout: nothing was signalled for le ms, so
-                    ' status is posted as a keep-alive.
-                    If System.Threading.WaitHandle.WaitAny(h, le, False) = 258 AndAlso IsConnected() Then
+                    ' WaitTimeout: nothing was signalled for le ms, so status is posted as a
+                    ' keep-alive.
+                    If System.Threading.WaitHandle.WaitAny(h, le, False) = System.Threading.WaitHandle.WaitTimeout AndAlso IsConnected() Then
                         PostStationStatus()
                     End If
                 End If 'm_ShutdownEvent.WaitOne()
