@@ -393,6 +393,11 @@ Public Class MercuryProtocol
             ' Clears any signal left over from an earlier exchange before this command goes
             ' out.
             mRxEvent.[Event].Reset()
+            ' A reply that came in after its RxResponse timed out is dropped, so it cannot be
+            ' taken as the reply to this command.
+            Dim Stale As MercuryFrame = Nothing
+            While mRxQueue.TryDequeue(Stale, 0)
+            End While
             ' The frame sent is a new MercuryCmdFrame built from the caller's fields.
             Dim Cmd As New MercuryCmdFrame(CType(Frame, MercuryFrame))
             LogFrame("Tx", Cmd)

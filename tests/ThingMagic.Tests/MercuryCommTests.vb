@@ -125,6 +125,20 @@ Public Class MercuryCommTests
     End Sub
 
     <Fact>
+    Public Sub TxCommand_AfterAReplyThatCameTooLate_ReceivesItsOwnReply()
+        Dim Tcp As New TcpLink(mReader, 0)
+        mLinks.Add(Tcp)
+        Using Protocol As New MercuryProtocol
+            Protocol.ConnectEthernet("127.0.0.1", Tcp.Port)
+            ' The version reply arrives when nobody waits for it any more.
+            Assert.True(Protocol.TxCommand(New MercuryCmdFrame(&H3)))
+            Threading.Thread.Sleep(500)
+            Assert.True(Protocol.TxCommand(New MercuryCmdFrame(&H72)))
+            Assert.Equal(&H72, New MercuryRspFrame(Protocol.RxResponse(2000)).Command)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TryParse_LeavesAnIncompleteFrameInTheBuffer()
         Dim Good() As Byte = New MercuryRspFrame(&H22, 0US, New Byte() {2}).GetFrameBytes()
         ' An incomplete frame is no frame yet, and its bytes wait for the rest.
