@@ -345,7 +345,12 @@ Partial Public Class LabTrk128
         Dim EPCEncoding As RenleTro.RFID.EPCglobal.TDS.EPCEncoding = Nothing
         Dim Tag As LabTrk128 = Nothing
         EPCEncoding = TryConvertTagHexToEPCEncoding(HexString)
-        If Not (EPCEncoding Is Nothing) Then Tag = New LabTrk128(EPCEncoding.ProtocolControl, EPCEncoding.GetEPCData)
+        Try
+            If Not (EPCEncoding Is Nothing) Then Tag = New LabTrk128(EPCEncoding.ProtocolControl, EPCEncoding.GetEPCData)
+        Catch ex As ArgumentException
+            ' An AFI the constructor refuses gives Nothing, as any other invalid tag.
+            Return Nothing
+        End Try
         ' Unlike the raw-data overloads, this builds the tag directly and returns Nothing unless
         ' every field is in range.
         Return If(Tag IsNot Nothing AndAlso Tag.IsValid, Tag, Nothing)
@@ -466,6 +471,8 @@ Partial Public Class LabTrk128
         If GetNSIToggleBitFromPC(Gen2PC) = False Then Return False
 
         Dim AFI As Byte = GetAFIFromPC(Gen2PC)
+        ' The same three AFIs, 0x08 to 0x0A, that the constructor accepts.
+        If (AFI <> &H8) AndAlso (AFI <> &H9) AndAlso (AFI <> &HA) Then Return False
         Try
             AFIToFilterValue(AFI)
         Catch

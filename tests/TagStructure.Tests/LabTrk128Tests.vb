@@ -67,8 +67,9 @@ Public Class LabTrk128Tests
         For Each PC As UInt16 In {&H4009US, &H410BUS, &H3909US}
             Assert.Null(LabTrk128.TryConvertTagDataToLabTrk128(PC, EPC))
             Assert.IsNotType(Of LabTrk128)(EPCEncodingFactory.Create(PC, EPC))
+            Assert.False(LabTrk128.IsValidGen2PC(PC))
         Next
-        Assert.Throws(Of ArgumentException)(Function() LabTrk128.TryConvertTagHexToLabTrk128("4120-" & SampleHex.Substring(4)))
+        Assert.Null(LabTrk128.TryConvertTagHexToLabTrk128("4120-" & SampleHex.Substring(4)))
     End Sub
 
 End Class
