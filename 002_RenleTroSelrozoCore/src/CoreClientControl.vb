@@ -1256,13 +1256,14 @@ Public Class CoreClientControl
                             Dim rsp As CoreResponse = Nothing
                             ' At most 26 attempts per pass, counted even when Peek fails, so
                             ' the loop returns to the wait handles. The store position moves
-                            ' only after a successful send; a failed item is retried on a
-                            ' later pass.
+                            ' once the service has answered, also when it refuses the item; one
+                            ' that did not reach it (not connected or authorized, or no reply)
+                            ' is retried on a later pass.
                             While Not m_ObsStore.IsEmpty AndAlso (ic <= 25)
                                 ic = ic + 1
                                 If m_ObsStore.GetLastRecord(cleared, oneObs) Then
                                     DoDeactivate(oneObs, rsp)
-                                    If (rsp IsNot Nothing) AndAlso (Not rsp.IsError) Then
+                                    If (rsp IsNot Nothing) AndAlso (rsp.ErrCode <> ErrorCode.NotAuthorized) AndAlso (rsp.ErrCode <> ErrorCode.ServerFault) Then
                                         m_ObsStore.RemoveRecord(cleared)
                                     End If
                                 End If
@@ -1278,10 +1279,11 @@ Public Class CoreClientControl
                             While Not m_LocalQue.IsEmpty AndAlso (ic <= 25)
                                 ic = ic + 1
                                 Dim rsp As CoreResponse = Nothing
-                                ' Peek first and Dequeue only on success, so a failed
-                                ' observation stays at the head and is retried.
+                                ' Peek first and Dequeue once the service has answered, also
+                                ' with a refusal, so only an observation that did not reach it
+                                ' stays at the head and is retried.
                                 DoDeactivate(m_LocalQue.Peek, rsp)
-                                If (rsp IsNot Nothing) AndAlso (Not rsp.IsError) Then
+                                If (rsp IsNot Nothing) AndAlso (rsp.ErrCode <> ErrorCode.NotAuthorized) AndAlso (rsp.ErrCode <> ErrorCode.ServerFault) Then
                                     m_LocalQue.Dequeue()
                                 End If
                             End While
