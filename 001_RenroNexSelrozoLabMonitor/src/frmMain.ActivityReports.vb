@@ -98,11 +98,12 @@ Partial Public Class frmMain
             AppLogger.LogMsg(LogLevel.Debug, "About to Dispose of the Print Preview Dialog for the SearchedPartNbrs")
             reportPrintTool1.Dispose()
 
-            ' Ready is reached only on success. If anything above throws, the error is only logged
-            ' and the run mode stays as it was.
+            ' Ready is reached only on success. If anything above throws, the error is logged and
+            ' shown, and the panel stays open, so the user can try again or leave it with Exit.
             SetRunMode(RunModes.Ready)
         Catch ex As Exception
-            AppLogger.LogMsg(LogLevel.Debug, "Problems mnuRptActivity_Click: {0}", currentMode.ToString)
+            AppLogger.LogMsg(LogLevel.Error, "Problems mnuRptActivity_Click: {0}. Error: {1}", currentMode.ToString, ex.Message & vbCrLf & ex.ToString())
+            RenleTro.Windows.Forms.BigMessageBox.Show("The activity report could not be made." & vbCrLf & "Error: " & ex.Message, "Activity Report", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -335,9 +335,9 @@ Partial Public Class frmMain
 
             Else
 
-                ' An EPC with no matching AssetMaster row is handled as a database error, not as
-                ' an unknown tag.
-                SetRunMode(RunModes.Error_Database)
+                ' An EPC with no matching AssetMaster row is a tag without a record, as in the
+                ' reader's LookingForTags branch.
+                SetRunMode(RunModes.TagFound_NoAssetRecd)
 
             End If
 
