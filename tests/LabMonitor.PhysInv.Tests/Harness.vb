@@ -61,6 +61,12 @@ Public NotInheritable Class Harness
         ui.SetApartmentState(ApartmentState.STA)
         ui.Start()
         ready.WaitOne()
+        ' The windows are closed on their thread before the test domain unloads, so unloading
+        ' aborts no paint and finalizes no drawing buffer of a window still shown.
+        AddHandler AppDomain.CurrentDomain.DomainUnload, Sub() Run(Sub()
+                                                                        Application.OpenForms.Cast(Of Form).ToList.ForEach(Sub(f) f.Dispose())
+                                                                        Application.ExitThread()
+                                                                    End Sub)
 
         Run(Sub()
                 Dim forms As Object = GetType(frmMain).Assembly.GetType("RenroNex.Selrozo.LabMonitor.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing)
